@@ -1,8 +1,6 @@
 Partial Public Class PPH1503DForm
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function QueryPerformanceCounter Lib "kernel32" (ByRef lpPerformanceCount As Long) As Long
-    Private Declare Function QueryPerformanceFrequency Lib "kernel32" (ByRef lpFrequency As Long) As Long
 
     Private Sub Button112_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReload2.Click
         Dim r As String

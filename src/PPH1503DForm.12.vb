@@ -1,4 +1,3 @@
-Imports PPH_Series.PPH_Parameter
 Imports System.Globalization
 
 Partial Public Class PPH1503DForm

@@ -35,9 +35,6 @@ Partial Public Class PPH1503DForm
     ''' before each SendCurrType call.
     ''' </summary>
     Dim Sendtype As String
-    Private Timer1FlagStart, Timer6FlagStart As Integer
-    Private CH1_Voltage As Single
-    Private CH2_Current_TEXT As String
 
     Public Sub ReadCurrRang()
         Dim ReceiveData As String

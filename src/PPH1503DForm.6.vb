@@ -5,12 +5,6 @@ Partial Public Class PPH1503DForm
     Inherits System.Windows.Forms.Form
 
 
-    Private Declare Function QueryPerformanceCounter Lib "kernel32" ( _
-    ByRef lpPerformanceCount As Long) As Long
-
-    '   Declare a function to retrieve the performance frequency.
-    Private Declare Function QueryPerformanceFrequency Lib "kernel32" ( _
-    ByRef lpFrequency As Long) As Long
 
     Public Sub ReadCurrent2()
         Dim result As String = ""

@@ -22,21 +22,15 @@ Partial Public Class PPH1503DForm
     Private components As System.ComponentModel.IContainer
 
     Private WithEvents Panel2 As System.Windows.Forms.Panel
-    Private WithEvents NumCurr As System.Windows.Forms.NumericUpDown
-    Private WithEvents NumVolt As System.Windows.Forms.NumericUpDown
-    Private WithEvents LabelCurr As System.Windows.Forms.Label
+    Friend WithEvents NumVolt As System.Windows.Forms.NumericUpDown
     Private WithEvents LabelVolt As System.Windows.Forms.Label
     Private WithEvents PictureBox2 As System.Windows.Forms.PictureBox
-    Private WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-    Private WithEvents LabelSourceCurr As System.Windows.Forms.Label
-    Private WithEvents LabelSourceVolt As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Private WithEvents GroupBoxViewVI As System.Windows.Forms.GroupBox
     Private WithEvents ButtonProgram As System.Windows.Forms.Button
     Private WithEvents ButtonSource As System.Windows.Forms.Button
-    Private WithEvents ButtonOutput As System.Windows.Forms.Button
+    Friend WithEvents ButtonOutput As System.Windows.Forms.Button
     Private WithEvents GroupBox3 As System.Windows.Forms.GroupBox
-    Private WithEvents cobType As System.Windows.Forms.ComboBox
-    Private WithEvents cobRang As System.Windows.Forms.ComboBox
     Private WithEvents LabelType As System.Windows.Forms.Label
     Private WithEvents LabelRang As System.Windows.Forms.Label
     Private WithEvents GroupBoxPulse As System.Windows.Forms.GroupBox
@@ -49,8 +43,7 @@ Partial Public Class PPH1503DForm
     Private WithEvents cobPulseMode As System.Windows.Forms.ComboBox
     Private WithEvents LabelPulseMode As System.Windows.Forms.Label
     Private WithEvents GroupBoxPicture As System.Windows.Forms.GroupBox
-    Private WithEvents Label12 As System.Windows.Forms.Label
-    Private WithEvents GroupBoxVandI As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBoxVandI As System.Windows.Forms.GroupBox
     Private WithEvents numOVP As System.Windows.Forms.NumericUpDown
     Private WithEvents CheckBoxOVP As System.Windows.Forms.CheckBox
     Private WithEvents cobLimMode As System.Windows.Forms.ComboBox
@@ -71,7 +64,7 @@ Partial Public Class PPH1503DForm
     Private WithEvents LabelPulseAver As System.Windows.Forms.Label
     Private WithEvents NumPulseAver As System.Windows.Forms.NumericUpDown
     Private WithEvents CheckBox2 As System.Windows.Forms.CheckBox
-    Private WithEvents Timer3 As System.Windows.Forms.Timer
+    Friend WithEvents Timer3 As System.Windows.Forms.Timer
     Private WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents SaveVANDIToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ActionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -84,9 +77,8 @@ Partial Public Class PPH1503DForm
     Private WithEvents ButRun As System.Windows.Forms.Button
     Friend WithEvents Timer4 As System.Windows.Forms.Timer
     Private WithEvents Button1 As System.Windows.Forms.Button
-    Private WithEvents GroupBoxVandI2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBoxVandI2 As System.Windows.Forms.GroupBox
     Private WithEvents GroupBoxViewDVM2 As System.Windows.Forms.GroupBox
-    Private WithEvents LabelSourceDVM2 As System.Windows.Forms.Label
     Private WithEvents PictureBox3 As System.Windows.Forms.PictureBox
     Private WithEvents GroupBoxPulse2 As System.Windows.Forms.GroupBox
     Private WithEvents CheckBox3 As System.Windows.Forms.CheckBox
@@ -101,8 +93,6 @@ Partial Public Class PPH1503DForm
     Private WithEvents cobPulseMode2 As System.Windows.Forms.ComboBox
     Private WithEvents LabelPulseMode2 As System.Windows.Forms.Label
     Private WithEvents GroupBox9 As System.Windows.Forms.GroupBox
-    Private WithEvents cobType2 As System.Windows.Forms.ComboBox
-    Private WithEvents cobRang2 As System.Windows.Forms.ComboBox
     Private WithEvents LabelType2 As System.Windows.Forms.Label
     Private WithEvents LabelRang2 As System.Windows.Forms.Label
     Private WithEvents ButtonReload2 As System.Windows.Forms.Button
@@ -114,33 +104,27 @@ Partial Public Class PPH1503DForm
     Friend WithEvents SVICH2ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents GroupBoxViewDVM As System.Windows.Forms.GroupBox
     Private WithEvents ButtonReload As System.Windows.Forms.Button
-    Private WithEvents LabelSourceDVM As System.Windows.Forms.Label
     Private WithEvents PictureBox4 As System.Windows.Forms.PictureBox
-    Friend WithEvents DVM_Timer2 As System.Windows.Forms.Timer
     Private WithEvents GroupBoxViewVI2 As System.Windows.Forms.GroupBox
-    Private WithEvents ButtonOutput2 As System.Windows.Forms.Button
-    Private WithEvents Label2 As System.Windows.Forms.Label
-    Private WithEvents LabelSourceCurr2 As System.Windows.Forms.Label
-    Private WithEvents LabelSourceVolt2 As System.Windows.Forms.Label
+    Friend WithEvents ButtonOutput2 As System.Windows.Forms.Button
     Private WithEvents PictureBox5 As System.Windows.Forms.PictureBox
     Private WithEvents Label6 As System.Windows.Forms.Label
-    Private WithEvents NumCurr2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumCurr2 As System.Windows.Forms.NumericUpDown
     Private WithEvents Label7 As System.Windows.Forms.Label
-    Private WithEvents NumVolt2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumVolt2 As System.Windows.Forms.NumericUpDown
     Private WithEvents GroupBox7 As System.Windows.Forms.GroupBox
     Private WithEvents ButtonSendprogram As System.Windows.Forms.Button
-    Private WithEvents ButtonStopprogram As System.Windows.Forms.Button
+    Friend WithEvents ButtonStopprogram As System.Windows.Forms.Button
     Private WithEvents GroupBox6 As System.Windows.Forms.GroupBox
     Private WithEvents Label1 As System.Windows.Forms.Label
     Private WithEvents cobProgramVolt As System.Windows.Forms.ComboBox
     Private WithEvents Pic1 As System.Windows.Forms.PictureBox
-    Private WithEvents ButtonView As System.Windows.Forms.Button
+    Friend WithEvents ButtonView As System.Windows.Forms.Button
     Private WithEvents GroupBox5 As System.Windows.Forms.GroupBox
     Private WithEvents ButtonSaveAs As System.Windows.Forms.Button
     Private WithEvents ButtonLoad As System.Windows.Forms.Button
     Private WithEvents LabStep As System.Windows.Forms.Label
     Private WithEvents numStep As System.Windows.Forms.NumericUpDown
-    Private WithEvents LabelRear As System.Windows.Forms.Label
     Private WithEvents ButtonRear As System.Windows.Forms.Button
     Private WithEvents Label3 As System.Windows.Forms.Label
     Private WithEvents Label4 As System.Windows.Forms.Label
@@ -166,8 +150,6 @@ Partial Public Class PPH1503DForm
     Friend WithEvents ProDataGridView As System.Windows.Forms.DataGridView
     Friend WithEvents Setup As System.Windows.Forms.DataGridViewButtonColumn
     Friend WithEvents Time As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents V As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents I As System.Windows.Forms.DataGridViewTextBoxColumn
 
     ''' <summary>
     ''' The fixed en-US culture always formats and parses numbers with "." as the decimal separator.
@@ -234,7 +216,6 @@ Partial Public Class PPH1503DForm
     Dim PD(4999) As Single
     Dim DoubleC As Boolean = False
     Dim Sendrang As String
-    Dim Sendtype As String
     ''' <summary>
     ''' Single keeps about 7 significant digits. Once a running total reaches about 10000, a reading
     ''' of 0.0001 added to it is lost.

@@ -341,5 +341,67 @@ Partial Public Class PPH1503Form
         End Try
     End Sub
 
+    Sub SendVoltage()
+        If Not PPH.SendCMD("sour:volt " + NumVolt.Value.ToString(cultureFormat)) Then
+            MsgBox("Connected Error!", , "Error")
+            Exit Sub
+        End If
+        ReadNrv()
+    End Sub
+
+    Sub SendCurrent()
+        ' The single model's ranges have no scale factor, so the value goes out in amps.
+        If Not PPH.SendCMD("sour:curr " + NumCurr.Value.ToString(cultureFormat)) Then
+            MsgBox("Connected Error!", , "Error")
+            Exit Sub
+        End If
+        ReadNrc()
+    End Sub
+
+    ''' <summary>
+    ''' This sends whatever Sendrang holds, so callers must set it first.
+    ''' </summary>
+    Sub SendCurrRang()
+        If Not PPH.SendCMD(Sendrang) Then
+            MsgBox("Connected Error!", , "Error")
+            Exit Sub
+        End If
+    End Sub
+
+    Sub SendTriMode()
+        If Not PPH.SendCMD("sens:pcur:mode " + cobPulseMode.Text) Then
+            MsgBox("Connected Error!", , "Error")
+            Exit Sub
+        End If
+    End Sub
+
+    Sub SendIntTime()
+        ' The control is in microseconds and the command takes seconds.
+        If Not PPH.SendCMD("sens:pcur:time:" + cobPulseMode.Text + " " + (CDbl(NumPulseintTime.Value) / 1000000).ToString(cultureFormat)) Then
+            MsgBox("Connected Error!", , "Error")
+            Exit Sub
+        End If
+    End Sub
+
+    Sub SendTriDelay()
+        If Not PPH.SendCMD("sens:pcur:sync:delay " + NumPulseDelay.Value.ToString(cultureFormat)) Then
+            MsgBox("Connected Error!", , "Error")
+            Exit Sub
+        End If
+    End Sub
+
+    Sub SendTriLevel()
+        If Not PPH.SendCMD("sens:pcur:sync:tlevel " + NumPulseLevel.Value.ToString(cultureFormat)) Then
+            MsgBox("Connected Error!", , "Error")
+            Exit Sub
+        End If
+    End Sub
+
+    Sub SendAverRead()
+        If Not PPH.SendCMD("sens:pcur:aver " + NumPulseAver.Value.ToString(cultureFormat)) Then
+            MsgBox("Connected Error!", , "Error")
+            Exit Sub
+        End If
+    End Sub
 
 End Class

@@ -4,8 +4,6 @@ Imports System.Globalization
 Partial Public Class PPH1503Form
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function QueryPerformanceCounter Lib "kernel32" (ByRef lpPerformanceCount As Long) As Long
-    Private Declare Function QueryPerformanceFrequency Lib "kernel32" (ByRef lpFrequency As Long) As Long
 
     Public WithEvents Panel1 As System.Windows.Forms.Panel
 

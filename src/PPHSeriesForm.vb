@@ -26,7 +26,7 @@ Public Class PPHSeriesForm
 
     Sub ShowNewActiveFormPPH1503Form(Optional ByVal ShowSample As Boolean = True)
         Try
-            Dim frm As New PPH1503Form
+            Dim frm As PPH1503Form = PPH1503Form
             frm.MdiParent = Me
 
             frm.Show()
@@ -42,7 +42,7 @@ Public Class PPHSeriesForm
 
     Sub ShowNewActiveFormPPH1503DForm(Optional ByVal ShowSample As Boolean = True)
         Try
-            Dim frm As New PPH1503DForm
+            Dim frm As PPH1503DForm = PPH1503DForm
             frm.MdiParent = Me
 
             frm.Show()

@@ -73,7 +73,7 @@ Public Class PPH1503DDataForm
                 Next
                 Me.MaxTB.Text = RealCurr(maxcurr) * 1000!
                 Me.MinTB.Text = RealCurr(mincurr) * 1000!
-                Me.AverTB.Text = aver / (j - k + 1) * 1000
+                Me.AverTB.Text = aver / Math.Max(j - k, 1) * 1000
 
             End If
 

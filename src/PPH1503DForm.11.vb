@@ -273,7 +273,7 @@ Partial Public Class PPH1503DForm
         DrawPragram(Pic1.CreateGraphics)
     End Sub
 
-    Private Sub cobProgramCurr_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cobProgramCurr_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobProgramCurr.SelectedIndexChanged
         Dim n As Integer
         Dim tempPGC As Single
         Select Case cobProgramCurr.SelectedIndex
@@ -445,7 +445,7 @@ Partial Public Class PPH1503DForm
 
             Maxvalue = RealCurr(0)
             Minvalue = RealCurr(0)
-            For xi = 0 To RealCount
+            For xi = 0 To RealCount - 1
                 If Maxvalue < RealCurr(xi) Then
                     Maxvalue = RealCurr(xi)
                 End If
@@ -510,7 +510,7 @@ Partial Public Class PPH1503DForm
 
                 Dim k As Integer
                 k = 0
-                For xi = 0 To RealCount - 1
+                For xi = 0 To RealCount - 2
                     If RealCurr(xi) * 1000 > RealMaxY Then
                         YY1 = 350
                     Else

@@ -361,7 +361,7 @@ Partial Public Class PPH1503DForm
 
     End Sub
 #Region " Resistance設定與讀取 "
-    Private Sub NumericUpDownResistance_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NumericUpDownResistance_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDownResistance.ValueChanged
 
         ' IsSendOK blocks sending while disconnected. It is set to False on disconnect and on read
         ' failures.
@@ -398,10 +398,10 @@ Partial Public Class PPH1503DForm
 
 
 #Region " DVM read average設定與讀取 "
-    Private Sub NumVIAver_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NumVIAver_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumVIAver.ValueChanged
         If IsSendOK = True Then SendAverVIDVMRead(1)
     End Sub
-    Private Sub NumVIAver_Value2Changed(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NumVIAver_Value2Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumVIAver2.ValueChanged
         If IsSendOK = True Then SendAverVIDVMRead(2)
     End Sub
     Public Sub SendAverVIDVMRead(ByVal CH As Integer)
@@ -580,7 +580,7 @@ Partial Public Class PPH1503DForm
     End Sub
 #End Region
 
-    Private Sub DisconnectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DisconnectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DisconnectToolStripMenuItem.Click, ToolStripButton2.Click
         ' With no session there is nothing to close, and the display is left as it is.
         If IsNothing(PPH) Then Exit Sub
 

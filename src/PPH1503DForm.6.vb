@@ -121,7 +121,7 @@ Partial Public Class PPH1503DForm
 
     End Sub
 
-    Private Sub ToolsMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
+    Private Sub ToolsMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click, ConnectToolStripMenuItem.Click
         Dim p As New PPH1503DConnectForm()
         p.ShowDialog(Me)
         ' Nothing is refreshed unless the connect dialog left IsSendOK set.
@@ -535,16 +535,17 @@ Partial Public Class PPH1503DForm
 
         Sum = 0
 
-        ' Indices 4 and 5 use fixed full-scale values. Every other entry takes its number from the
-        ' item text.
+        ' Volt indices 4 and 5 and current indices 3 and 4 (50mV/div, 10mV/div, 50mA/div and
+        ' 10mA/div) use fixed full-scale values. Every other entry takes its number from the item
+        ' text.
         Select Case cobProgramVolt.SelectedIndex
             Case 4 : value_V_MAX = 0.05
             Case 5 : value_V_MAX = 0.01
             Case Else : value_V_MAX = Val(cobProgramVolt.Text)
         End Select
         Select Case cobProgramCurr.SelectedIndex
-            Case 4 : value_I_MAX = 0.05
-            Case 5 : value_I_MAX = 0.01
+            Case 3 : value_I_MAX = 0.05
+            Case 4 : value_I_MAX = 0.01
             Case Else : value_I_MAX = Val(cobProgramCurr.Text)
         End Select
         If numStep.Value > 0 Then

@@ -190,7 +190,7 @@ Partial Public Class PPH1503DForm
         DrawPragram(Pic1.CreateGraphics)
 
     End Sub
-    Private Sub ButtonRear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonRear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRear.Click
         If IsSendOK = True Then ' 檢查是否有正常傳送SCPI訊號
 
             If LabelRear.Text = "Rear" Then
@@ -199,14 +199,14 @@ Partial Public Class PPH1503DForm
                 If Not PPH.SendCMD("ROUT:TERM FRON") Then Exit Sub
                 LabelRear.Text = "Front"
                 LabelRear.ForeColor = Color.GreenYellow
-                REAR_Voltage_Range()
+                ' The front terminals use the CH1 voltage threshold of the 5A current/voltage
+                ' clamp, 9.2.
+                CH1_Voltage = 9.2
             Else
                 If Not PPH.SendCMD("ROUT:TERM REAR") Then Exit Sub
                 LabelRear.Text = "Rear"
                 LabelRear.ForeColor = Color.Red
-                ' Selecting the rear terminals sets the CH1 voltage threshold used by the 5A
-                ' current/voltage clamp to 9.2.
-                CH1_Voltage = 9.2
+                REAR_Voltage_Range()
             End If
         End If
     End Sub

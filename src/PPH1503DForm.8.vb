@@ -199,7 +199,7 @@ Partial Public Class PPH1503DForm
             LabelSourceCurr2.ForeColor = Color.Cyan
             NumVolt2.Enabled = True
             NumCurr2.Enabled = True
-            GroupBoxVandI.Text = "V AND I Setting"
+            GroupBoxVandI2.Text = "V AND I Setting"
             LabelSourceDVM2.ForeColor = Color.Gray
 
             ' Keeps the existing output state text and only recolours it. Anything other than
@@ -226,7 +226,7 @@ Partial Public Class PPH1503DForm
 
             GroupBoxPulse2.Visible = False
             GroupBoxVandI2.Visible = True
-            GroupBoxVandI.Text = "DVM Setting"
+            GroupBoxVandI2.Text = "DVM Setting"
         End If
     End Sub
 

@@ -69,7 +69,7 @@ Partial Public Class PPH1503Form
         MYpen.DashStyle = Drawing2D.DashStyle.Solid
     End Sub
 
-    Private Sub ToolsMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
+    Private Sub ToolsMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click, ConnectToolStripMenuItem.Click
 
         Dim ConnectForm As New PPH1503ConnectForm
         ConnectForm.ShowDialog(Me)
@@ -355,7 +355,7 @@ Partial Public Class PPH1503Form
     ''' 1-based step number in column 0, and removal always takes the row at index numStep, so
     ''' trailing rows go.
     ''' </summary>
-    Private Sub NumericUpDown8_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NumericUpDown8_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numStep.ValueChanged
         Dim I As Integer
         If ch = True Then
             If numStep.Value > st Then
@@ -378,7 +378,7 @@ Partial Public Class PPH1503Form
 
     End Sub
 
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonView.Click
         Dim I As Integer
         Dim Volt As Single
         Sum = 0
@@ -426,7 +426,7 @@ Partial Public Class PPH1503Form
     ''' step read-back off, send the step count, then send each step and wait for its "ACK". Output
     ''' and external stepping are enabled only after every step is accepted.
     ''' </summary>
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSendprogram.Click
         Dim I As Integer
         Dim StepNum As String = ""
         Dim BackData As String = ""
@@ -506,7 +506,7 @@ Partial Public Class PPH1503Form
 
     End Sub
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStopprogram.Click
         Try
             ' External stepping is turned off before the output, so no step runs after the output
             ' is switched off.
@@ -524,7 +524,7 @@ Partial Public Class PPH1503Form
 
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonLoad.Click
         Dim openFile As OpenFileDialog
         openFile = New OpenFileDialog
         openFile.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
@@ -536,7 +536,7 @@ Partial Public Class PPH1503Form
         End If
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSaveAs.Click
 
         Dim saveFile As SaveFileDialog = New SaveFileDialog()
         Dim filepath As String
@@ -596,5 +596,60 @@ Partial Public Class PPH1503Form
         GroupBoxPicture.Visible = False
         ButtonStopprogram.Enabled = False
         DrawPragram(Pic1.CreateGraphics())
+    End Sub
+
+    Private Sub ExitToolsStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click, ToolStripButton1.Click
+        PPHSeriesForm.Close()
+    End Sub
+
+    Private Sub MDIForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' The timers are stopped before disconnecting so none can tick while the link is closing.
+        ' Any exception is swallowed so the form still closes.
+        If IsSendOK Then
+            Try
+                Timer1.Enabled = False
+                Timer2.Enabled = False
+                Timer3.Enabled = False
+                Timer4.Enabled = False
+                PPH.disconnect()
+            Catch ex As Exception
+            End Try
+        End If
+    End Sub
+
+    Private Sub MDImain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' Every polling timer starts off and stays off until something enables it.
+        Timer1.Enabled = False
+        Timer2.Enabled = False
+        Timer3.Enabled = False
+        Timer4.Enabled = False
+
+        Panel3.Visible = False
+
+        ' The Source Measurement page shows first: its button is flat and disabled.
+        ButtonSource.FlatStyle = FlatStyle.Flat
+        ButtonProgram.FlatStyle = FlatStyle.Standard
+        Panel1.Visible = False
+        ButtonSource.Enabled = False
+        ButtonProgram.Enabled = True
+
+        DrawRect()
+
+        Dim Index As Integer
+        ' The program grid gets ten rows, numbered 1 to 10 in the first column.
+        For Index = 0 To 9
+            ProDataGridView.Rows.Add()
+            ProDataGridView.Rows(Index).Cells(0).Value = Index + 1
+        Next
+
+        GroupBoxPicture.Visible = True
+        ' The operating controls stay disabled until a connection enables them (Able).
+        GroupBoxVandI.Enabled = False
+        SaveVANDIToolStripMenuItem.Enabled = False
+        Enable()
+
+        cobProgramVolt.Enabled = False
+
+        ch = True
     End Sub
 End Class

@@ -4,7 +4,7 @@ Imports System.Threading
 Partial Public Class PPH1503Form
     Inherits System.Windows.Forms.Form
 
-    Private Sub ButtonRear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonRear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRear.Click
         If IsSendOK = True Then
             ' The label shows the active terminals, so the opposite terminal is requested. The
             ' label flips only when the command succeeds.
@@ -70,7 +70,7 @@ Partial Public Class PPH1503Form
         ButtonDataload.Enabled = False
 
     End Sub
-    Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumVolt.ValueChanged
         NumVolt.Maximum = 15.2
 
         ' Voltage above 9.2 V and current above 3.2 A are never both kept. Raising the voltage
@@ -89,7 +89,7 @@ Partial Public Class PPH1503Form
         End If
 
     End Sub
-    Private Sub NumericUpDown2_ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub NumericUpDown2_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles NumCurr.ValueChanged
         If cobRang.Text = "5A" Then
             NumCurr.Maximum = 5.2
             ' This is the reverse of the voltage handler's rule. In the 5A range, a current above

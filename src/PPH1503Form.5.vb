@@ -121,36 +121,36 @@ Partial Public Class PPH1503Form
         End If
     End Sub
 
-    Private Sub NumericUpDown7_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NumericUpDown7_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumintRate.ValueChanged
         SendPLC()
 
     End Sub
 
-    Private Sub ComboBox7_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox7_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobLimMode.SelectedIndexChanged
         Sendlimmode()
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobPowOnSetup.SelectedIndexChanged
         Sendpos()
 
     End Sub
 
 
-    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRelaycon.SelectedIndexChanged
         Sendrel()
 
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxOVP.CheckedChanged
         SendovpOK()
     End Sub
 
-    Private Sub NumericUpDown9_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NumericUpDown9_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numOVP.ValueChanged
 
         Sendovp()
     End Sub
 
-    Private Sub ComboBox5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRecallSetup.SelectedIndexChanged
 
         Sendrcl()
 
@@ -371,7 +371,7 @@ Partial Public Class PPH1503Form
         End If
     End Sub
 
-    Private Sub Pic1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Pic1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Pic1.Paint
         DrawPragram(e.Graphics)
     End Sub
 
@@ -508,7 +508,7 @@ Partial Public Class PPH1503Form
         Pic.DrawImage(MP.Mybmp, 0, 0)
     End Sub
 
-    Private Sub cobProgramVolt_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cobProgramVolt_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobProgramVolt.SelectedIndexChanged
         Dim Scale As Single
         Select Case cobProgramVolt.SelectedIndex
             Case 4

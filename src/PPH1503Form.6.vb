@@ -396,7 +396,7 @@ Partial Public Class PPH1503Form
         DrawPcur()
         ToolStripStatusLabel.Text = "OK"
     End Sub
-    Private Sub NumVIAver_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NumVIAver_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumVIAver.ValueChanged
         ' While IsSendOK is False, changing the value does not send anything to the instrument.
         If IsSendOK = True Then SendAverVIDVMRead()
     End Sub
@@ -421,7 +421,7 @@ Partial Public Class PPH1503Form
 
     End Sub
 
-    Private Sub DisconnectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DisconnectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DisconnectToolStripMenuItem.Click, ToolStripButton2.Click
 
         ' With no instrument object there is nothing to close, and the display is left as it is.
         If PPH Is Nothing Then Exit Sub

@@ -198,7 +198,6 @@ Public Class PPHCOM
 
         Try
 
-            MsgBox("HERE")
             mbSession.Timeout = TimeOutS
             mbSession.Write(Command + DefaultSuffix)
 

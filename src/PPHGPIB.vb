@@ -290,6 +290,8 @@ Public Class PPHGPIB
             ErrMessage.Message = ErrMessage.Message + ex.Message
             Done = False
             Throw ex
+        Finally
+            SendState = False
         End Try
         inString = ValueRead
         Return Done

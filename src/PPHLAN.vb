@@ -187,6 +187,32 @@ Public Class PPHLAN
         inString = valueRead
         Return isConnected
     End Function
+    ''' <summary>
+    ''' Like SendQuery, but receives until the reply's line feed, so a long reply such as the 5000
+    ''' pulse values arrives whole. The line feed is dropped.
+    ''' </summary>
+    Public Function Send_Query(ByVal Command As String, ByRef inString As String, Optional ByVal Delay_mS As Long = 100, Optional ByVal EOFChar As Char = vbLf, Optional ByVal TimeOut_S As Integer = 1) As Boolean
+        Dim isConnected As Boolean = False
+        Dim valueRead As String = ""
+        Dim recvBuFF(102400) As Byte
+        Dim nuqs As Integer
+        Try
+            If SendCMD(Command) = True Then
+                Do
+                    nuqs = Sclient.Receive(recvBuFF)
+                    valueRead = valueRead + System.Text.Encoding.ASCII.GetString(recvBuFF, 0, nuqs)
+                Loop Until nuqs = 0 Or InStr(valueRead, EOFChar) > 0
+                valueRead = Replace(valueRead, EOFChar, "")
+                isConnected = True
+            End If
+        Catch ex As Exception
+            ErrMessage.Message = ErrMessage.Message + ex.Message
+            isConnected = False
+            Throw ex
+        End Try
+        inString = valueRead
+        Return isConnected
+    End Function
     'Send a query through the LAN socket and obtain response. An exception will be thrown if the port is closed
     Public Function GetIDN() As String
         Dim valueRead As String = ""

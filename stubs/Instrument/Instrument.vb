@@ -51,6 +51,7 @@ Module Instrument
         If args.Length > 0 Then Model = args(0)
         Dim port As Integer = If(args.Length > 1, CInt(args(1)), 1026)
         Dim listener As New TcpListener(IPAddress.Loopback, port)
+        listener.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
         listener.Start()
         Console.WriteLine("Instrument stand-in " & Model & " on 127.0.0.1:" & port)
         Do

@@ -17,8 +17,13 @@ Public Class ProgramRun
     Private ReadOnly Failures As New List(Of Exception)
     Public Main As PPH_Series.PPHSeriesForm
     Private ReadOnly UiThread As Thread
+    ''' <summary>
+    ''' Forms left open by an earlier run, which this run leaves alone.
+    ''' </summary>
+    Private ReadOnly Foreign As New List(Of Form)
 
     Public Sub New()
+        Foreign.AddRange(OpenForms())
         UiThread = New Thread(Sub() GetType(PPH_Series.PPHSeriesForm).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))
         UiThread.SetApartmentState(ApartmentState.STA)
         UiThread.IsBackground = True
@@ -50,10 +55,10 @@ Public Class ProgramRun
         Dim deadline As DateTime = DateTime.Now.AddSeconds(20)
         Do
             For Each f As Form In OpenForms()
-                If TypeOf f Is T AndAlso f.IsHandleCreated AndAlso f.Visible AndAlso (match Is Nothing OrElse match(f)) Then Return CType(f, T)
+                If TypeOf f Is T AndAlso Not Foreign.Contains(f) AndAlso f.IsHandleCreated AndAlso f.Visible AndAlso (match Is Nothing OrElse match(f)) Then Return CType(f, T)
             Next
             DismissMessages()
-            If DateTime.Now > deadline Then Throw New TimeoutException("No " & GetType(T).Name & " opened.")
+            If DateTime.Now > deadline Then Throw New TimeoutException("No " & GetType(T).Name & " opened. " & Showing())
             Thread.Sleep(50)
         Loop
     End Function
@@ -82,7 +87,7 @@ Public Class ProgramRun
         Dim deadline As DateTime = DateTime.Now.AddSeconds(seconds)
         Do Until done.WaitOne(50)
             DismissMessages()
-            If DateTime.Now > deadline Then Throw New TimeoutException("The action did not end.")
+            If DateTime.Now > deadline Then Throw New TimeoutException("The action did not end. " & Showing())
         Loop
         If Failures.Count > 0 Then
             Dim failure As Exception = Failures(0)
@@ -117,9 +122,17 @@ Public Class ProgramRun
         Loop
     End Sub
 
+    Private Function Showing() As String
+        Dim names As New List(Of String)
+        For Each f As Form In OpenForms()
+            If Not Foreign.Contains(f) AndAlso f.Visible Then names.Add(f.GetType().Name & " '" & f.Text & "'")
+        Next
+        Return "Open: " & String.Join(", ", names) & ". Messages: " & String.Join(" | ", Messages)
+    End Function
+
     Private Sub DismissMessages()
         For Each f As Form In OpenForms()
-            If f.GetType().Name = "MessageBoxForm" AndAlso f.IsHandleCreated AndAlso f.Visible Then
+            If f.GetType().Name = "MessageBoxForm" AndAlso Not Foreign.Contains(f) AndAlso f.IsHandleCreated AndAlso f.Visible Then
                 Dim text As String = ""
                 For Each field As FieldInfo In f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
                     If field.Name = "msgbox_text" Then text = CStr(field.GetValue(f))
@@ -177,17 +190,44 @@ Public Class ProgramRun
     End Function
 
     ''' <summary>
+    ''' Types a path into the open file dialog and confirms it.
+    ''' </summary>
+    Public Sub ChooseFile(ByVal path As String)
+        Dim dialog As Form = WaitFor(Of Form)(Function(f) f.GetType().Name = "DialogForm")
+        Run(Sub()
+                For Each c As Control In dialog.Controls
+                    If TypeOf c Is ComboBox AndAlso Not c.Text.Contains("(*.") AndAlso c.GetType() Is GetType(ComboBox) Then c.Text = path
+                Next
+                For Each c As Control In dialog.Controls
+                    If TypeOf c Is Button AndAlso (c.Text = "Save" OrElse c.Text = "Open") Then CType(c, Button).PerformClick()
+                Next
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A private field of a form, read on the UI thread.
+    ''' </summary>
+    Public Function Field(Of T)(ByVal form As Form, ByVal name As String) As T
+        Return [Get](Function() CType(form.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), T))
+    End Function
+
+    ''' <summary>
     ''' Closes the program's main window and waits for the program to end.
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        If UiThread.IsAlive Then
-            Dim closing As ManualResetEvent = Start(Sub() Main.Close())
-            Dim deadline As DateTime = DateTime.Now.AddSeconds(30)
-            Do While UiThread.IsAlive AndAlso DateTime.Now < deadline
-                DismissMessages()
-                Thread.Sleep(50)
-            Loop
-        End If
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(30)
+        Do While UiThread.IsAlive AndAlso DateTime.Now < deadline
+            ' Dialogs left open by a failed test are closed first, then the main window.
+            Dim mine As List(Of Form) = OpenForms().FindAll(Function(f) Not Foreign.Contains(f) AndAlso f.Visible)
+            Dim last As Form = If(mine.Count > 0, mine(mine.Count - 1), Main)
+            Try
+                last.BeginInvoke(New MethodInvoker(Sub()
+                                                       If last.Modal Then last.DialogResult = DialogResult.Cancel Else last.Close()
+                                                   End Sub))
+            Catch ex As InvalidOperationException
+            End Try
+            Idle(300)
+        Loop
     End Sub
 End Class
 
@@ -205,7 +245,7 @@ Public Class InstrumentProcess
         Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Instrument.exe")
         Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & model & " " & port) With {
             .UseShellExecute = False, .RedirectStandardOutput = True})
-        Process.StandardOutput.ReadLine()
+        If Process.StandardOutput.ReadLine() Is Nothing Then Throw New InvalidOperationException("The instrument stand-in did not start on port " & port & ".")
         ' The links find their resources in this setting.
         Environment.SetEnvironmentVariable("VISA_RESOURCES",
             "USB0::0x1698::0x0837::000001::INSTR=127.0.0.1:" & port & ";GPIB0::16::INSTR=127.0.0.1:" & port & ";/dev/ttyS0=127.0.0.1:" & port)
@@ -215,6 +255,8 @@ Public Class InstrumentProcess
     ''' Sends one command to the stand-in and returns its reply, if it is a query.
     ''' </summary>
     Public Function Query(ByVal command As String) As String
+        ' The panel's own commands travel on another connection: let them arrive first.
+        Thread.Sleep(150)
         Using client As New System.Net.Sockets.TcpClient("127.0.0.1", Port)
             Dim stream As System.Net.Sockets.NetworkStream = client.GetStream()
             Dim writer As New StreamWriter(stream) With {.AutoFlush = True}

@@ -212,6 +212,13 @@ Public Class ProgramRun
     End Function
 
     ''' <summary>
+    ''' A control of a form by its name, private ones included.
+    ''' </summary>
+    Public Function Find(Of T As Control)(ByVal form As Form, ByVal name As String) As T
+        Return [Get](Function() CType(form.Controls.Find(name, True)(0), T))
+    End Function
+
+    ''' <summary>
     ''' Closes the program's main window and waits for the program to end.
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -106,6 +106,9 @@ Public Class DualPanelTests
 
         Run.Run(Sub() Panel.cobType2.SelectedIndex = Panel.cobType2.Items.IndexOf("DVMeter"))
         Assert.Equal("2.000  v", Run.Get(Function() Panel.LabelSourceDVM2.Text).Replace("V", "v"))
+        ' CH2's type names CH2's settings box, not CH1's.
+        Assert.Equal("DVM Setting", Run.Get(Function() Panel.GroupBoxVandI2.Text))
+        Assert.NotEqual("DVM Setting", Run.Get(Function() Panel.GroupBoxVandI.Text))
 
         ' Pulse current on CH1, with its settings and 5000-point waveform.
         Run.Run(Sub() Panel.cobType.SelectedIndex = Panel.cobType.Items.IndexOf("PCURrent"))

@@ -24,6 +24,11 @@ Public Class ProgramRun
 
     Public Sub New()
         Foreign.AddRange(OpenForms())
+        ' A program starts with no link.
+        PPH_Series.Module1.PPH = Nothing
+        PPH_Series.Module1.IsSendOK = False
+        PPH_Series.Module1.SendState = False
+        PPH_Series.Module1.ZoomOK = False
         UiThread = New Thread(Sub() GetType(PPH_Series.PPHSeriesForm).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))
         UiThread.SetApartmentState(ApartmentState.STA)
         UiThread.IsBackground = True

@@ -51,6 +51,14 @@ Public Class SinglePanelTests
     End Sub
 
     <Fact>
+    Public Sub ConnectOverUsbUsesTheVisaSession()
+        Assert.Equal("", Run.Connect(Panel.ConnectToolStripMenuItem, "USB"))
+        Assert.Equal("Connect Successful !", Run.Get(Function() Panel.ToolStripStatusLabel.Text))
+        Assert.IsType(Of PPHCOM)(PPH)
+        Assert.Equal(5D, Run.Get(Function() Panel.NumVolt.Value))
+    End Sub
+
+    <Fact>
     Public Sub OutputFollowsTheSetVoltageAndCurrent()
         Connect()
         Run.Run(Sub()

@@ -46,15 +46,8 @@ Public Class PPH1503DDataForm
                 mincurr = RealCurr(0)
 
 
-                Dim whilerow As DataGridViewRow
-
-                ' The new-row placeholder cannot be removed, so it is skipped while clearing.
-                Me.DataGridView1.SelectAll()
-                For Each whilerow In Me.DataGridView1.SelectedRows
-                    If whilerow.IsNewRow = False Then
-                        Me.DataGridView1.Rows.Remove(whilerow)
-                    End If
-                Next
+                ' The new-row placeholder cannot be removed, so Clear keeps it.
+                Me.DataGridView1.Rows.Clear()
 
                 Dim i As Integer
                 For i = 0 To j - 1
@@ -118,7 +111,7 @@ Public Class PPH1503DDataForm
 
 
                     Dim i As Integer
-                    For i = 0 To j - k
+                    For i = 0 To j - k - 1
                         ' Current is written as held in RealCurr, in A, not the mA shown in the
                         ' grid; time is the sample index times the cycle time.
                         studentsFile.WriteLine((i + k) * RealCycleTime & "," & RealCurr(i + k) & ",")
@@ -202,13 +195,7 @@ Public Class PPH1503DDataForm
                     Loop
 
                     If flag = True Then
-                        Me.DataGridView1.SelectAll()
-                        Dim whilerow As DataGridViewRow
-                        For Each whilerow In Me.DataGridView1.SelectedRows
-                            If whilerow.IsNewRow = False Then
-                                Me.DataGridView1.Rows.Remove(whilerow)
-                            End If
-                        Next
+                        Me.DataGridView1.Rows.Clear()
 
                         ' After clearing, RowCount is 1 for the new-row placeholder, so this adds
                         ' exactly N rows, N being (RightX - LeftX) * 1000 / RealCycleTime; 2 s at

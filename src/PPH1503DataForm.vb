@@ -33,11 +33,8 @@ Public Class PPH1503DataForm
                 cc = 0
                 maxcurr = CInt(RealCurr(0))
                 mincurr = CInt(RealCurr(0))
-                Me.DataGridView1.SelectAll()
-                ' The uncommitted new row is skipped because the grid throws if it is removed.
-                For Each oneRow As DataGridViewRow In Me.DataGridView1.SelectedRows
-                    If Not oneRow.IsNewRow Then Me.DataGridView1.Rows.Remove(oneRow)
-                Next
+                ' Clear keeps the uncommitted new row, which the grid does not let be removed.
+                Me.DataGridView1.Rows.Clear()
                 For i = 0 To j - 1
                     If RealCurr(i) > RealCurr(maxcurr) Then
                         maxcurr = i
@@ -90,7 +87,7 @@ Public Class PPH1503DataForm
                     ' above are in mA.
                     sw.WriteLine("Time(ms):,Current(A):,,")
 
-                    For i = 0 To j - k
+                    For i = 0 To j - k - 1
                         sw.WriteLine(CStr((i + k) * RealCycleTime) + "," + CStr(RealCurr(i + k)) + ",")
                     Next
                 Catch ex As Exception
@@ -164,10 +161,7 @@ Public Class PPH1503DataForm
                     Loop
                     If Ctimems = True Then
                         Dim cct As Int32
-                        Me.DataGridView1.SelectAll()
-                        For Each oneRow As DataGridViewRow In Me.DataGridView1.SelectedRows
-                            If Not oneRow.IsNewRow Then Me.DataGridView1.Rows.Remove(oneRow)
-                        Next
+                        Me.DataGridView1.Rows.Clear()
                         ' Tops the grid up to one row per sample. For 2 s at 10 ms, RowCount is 1
                         ' after clearing (the new row), so the loop adds 200 rows.
                         For cct = 0 To CInt((RightX - LeftX) * 1000 / RealCycleTime - DataGridView1.RowCount)

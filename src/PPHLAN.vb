@@ -116,7 +116,7 @@ Public Class PPHLAN
         If InStr(IDN, "," + streee + ",", CompareMethod.Text) Then
             Return True
         Else
-            If IpisOpen = True Then Sclient.Close()
+            If IpisOpen = True Then Sclient.Close() : IpisOpen = False
             Return False
         End If
 

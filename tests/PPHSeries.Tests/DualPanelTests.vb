@@ -276,6 +276,18 @@ Public Class DualPanelTests
         Run.Run(Sub() stopButton.PerformClick())
         Run.Finish(running)
         Assert.InRange(RealCount, 1, 100)
+
+        ' Reopened, the dialog lists and saves the shorter run's samples alone.
+        opening = Run.Start(Sub() dataButton.PerformClick())
+        data = Run.WaitFor(Of PPH1503DDataForm)()
+        Assert.Equal(RealCount, Run.Get(Function() data.DataGridView1.Rows.Count - 1))
+        Dim file As String = Path.Combine(Folder, "current.csv")
+        Dim saving As Threading.ManualResetEvent = Run.Start(Sub() data.Button1.PerformClick())
+        Run.ChooseFile(file)
+        Run.Finish(saving)
+        Assert.Equal(6 + RealCount, IO.File.ReadAllLines(file).Length)
+        Run.Run(Sub() data.Button3.PerformClick())
+        Run.Finish(opening)
     End Sub
 
     <Fact>

@@ -189,6 +189,9 @@ Public Class ProgramRun
                 address.Text = text
                 Dim connectButton As Button = If(one?.Button1, two.Button1)
                 connectButton.PerformClick()
+                ' A refused connect leaves the dialog open: Cancel closes it, as a user would.
+                Dim cancelButton As Button = If(one?.Button2, two.Button2)
+                If dialog.DialogResult = DialogResult.None Then cancelButton.PerformClick()
             End Sub)
         Finish(clicked)
         Return String.Join(vbLf, Messages.GetRange(before, Messages.Count - before))

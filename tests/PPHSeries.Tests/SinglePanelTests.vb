@@ -252,6 +252,7 @@ Public Class SinglePanelTests
         Run.ChooseFile(file)
         Run.Finish(saving)
         Assert.Equal("Average(mA):,400,", IO.File.ReadAllLines(file)(4))
+        Assert.Equal(6 + 10, IO.File.ReadAllLines(file).Length)
 
         RealCount = 0
         Dim loading As Threading.ManualResetEvent = Run.Start(Sub() data.Button2.PerformClick())
@@ -259,6 +260,19 @@ Public Class SinglePanelTests
         Run.Finish(loading)
         Assert.Equal(10, RealCount)
         Assert.Equal(0.4, CDbl(Run.Get(Function() data.DataGridView1(1, 9).Value)), 5)
+
+        ' A file shorter than its test time leaves no row of the earlier data, so Draw stores
+        ' only the file's values.
+        Dim shorter As String = Path.Combine(Folder, "shorter.csv")
+        IO.File.WriteAllLines(shorter, {"Test Time(S):,1,", "Cycle Time(ms):,100,", "Max(mA):,100,0,", "Min(mA):,100,0,",
+                                        "Average(mA):,100,", "Time(ms):,Current(A):,,", "0,0.1,", "100,0.1,"})
+        loading = Run.Start(Sub() data.Button2.PerformClick())
+        Run.ChooseFile(shorter)
+        Run.Finish(loading)
+        Assert.Null(Run.Get(Function() data.DataGridView1(1, 9).Value))
+        Run.Run(Sub() data.Button4.PerformClick())
+        Assert.Equal(0.1F, RealCurr(1))
+        Assert.Equal(0F, RealCurr(9))
         Run.Run(Sub() data.Button3.PerformClick())
         Run.Finish(opening)
 

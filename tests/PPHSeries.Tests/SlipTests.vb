@@ -3,8 +3,8 @@ Imports PPH_Series
 Imports PPH_Series.Module1
 
 ''' <summary>
-''' Faults that gave wrong results in a job: GPIB polling, the PPH-1510D rear voltage limit and the
-''' dual panel's real-time plot.
+''' Faults that gave wrong results in a job: GPIB polling, the PPH-1510D rear voltage limit, the
+''' dual panel's real-time plot and a refused LAN connect.
 ''' </summary>
 Public Class SlipTests
     Implements IDisposable
@@ -27,6 +27,19 @@ Public Class SlipTests
             Run.Idle(1500)
             Assert.False(SendState)
             Assert.Equal("6.000 V", Run.Get(Function() panel.LabelSourceVolt.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ARefusedLanConnectLeavesTheLinkUsable()
+        Run.Pick("PPH-1503D")
+        Dim panel As PPH1503DForm = Run.WaitFor(Of PPH1503DForm)()
+        Using instrument As New InstrumentProcess("PPH1503")
+            Assert.Equal("Connection Failed !", Run.Connect(panel.ConnectToolStripMenuItem, "LAN"))
+        End Using
+        Using instrument As New InstrumentProcess("PPH-1503D")
+            Assert.Equal("", Run.Connect(panel.ConnectToolStripMenuItem, "LAN"))
+            Assert.Equal("Connect Successful !", Run.Get(Function() panel.ToolStripStatusLabel.Text))
         End Using
     End Sub
 

@@ -29,7 +29,7 @@ Public Class MyCanvas   'Width : Height   百分比是由实际长宽的转换�
         OTop = 0
 
         CWidth = OWidth
-        CHeight = OWidth     '坐标和像素1：1
+        CHeight = OHeight    '坐标和像素1：1
         CLeft = OLeft
         CTop = OTop
 

@@ -42,8 +42,8 @@ Public Class PPH1503DDataForm
 
                 ' maxcurr and mincurr end as sample indexes, not currents; the save file writes
                 ' them and the double-click handlers use them as row numbers.
-                maxcurr = RealCurr(0)
-                mincurr = RealCurr(0)
+                maxcurr = 0
+                mincurr = 0
 
 
                 ' The new-row placeholder cannot be removed, so Clear keeps it.
@@ -114,7 +114,7 @@ Public Class PPH1503DDataForm
                     For i = 0 To j - k - 1
                         ' Current is written as held in RealCurr, in A, not the mA shown in the
                         ' grid; time is the sample index times the cycle time.
-                        studentsFile.WriteLine((i + k) * RealCycleTime & "," & RealCurr(i + k) & ",")
+                        studentsFile.WriteLine((i + k) * RealCycleTime & "," & RealCurr(i + k).ToString(Globalization.CultureInfo.InvariantCulture) & ",")
                     Next
 
                 Catch Ex As Exception
@@ -259,7 +259,9 @@ Public Class PPH1503DDataForm
             RealCurr(j) = Me.DataGridView1.CurrentCell.Value
         Next
 
-        PPH1503DForm.DrawZoomPix(PPH1503DForm.PictureBox1.CreateGraphics)
+        Using g As Graphics = PPH1503DForm.PictureBox1.CreateGraphics
+            PPH1503DForm.DrawZoomPix(g)
+        End Using
     End Sub
 #End Region
 

@@ -227,6 +227,9 @@ Partial Public Class PPH1503DForm
             HScrollBar1.Maximum = 9
             Tms = "ms"
         End If
+        ' A new window size starts again from the first sample: bar, offset and time labels.
+        HScrollBar1.Value = 0
+        Hvalue = 0 : Szoom = 0
 
         ReDrawPcur()
 
@@ -348,7 +351,9 @@ Partial Public Class PPH1503DForm
 
 
                 End If
-                DrawZoomPix(PictureBox1.CreateGraphics)
+                Using g As Graphics = PictureBox1.CreateGraphics
+                    DrawZoomPix(g)
+                End Using
             End If
 
         Catch ex As Exception
@@ -379,14 +384,16 @@ Partial Public Class PPH1503DForm
         V6 = CurrDiv
         If InStr(cobCurrdiv.Text, "mA") Then
             VScrollBar1.Maximum = 1000# / CurrDiv + 9
-            ' For mA ranges this sets Vvalue to 0. For example, at 100 mA the Maximum is 19 and
-            ' the Value is 10. Scrolling to 0 raises the offset by 10 * 100 = 1000 mA.
+            ' For mA ranges this is the zero-offset position. For example, at 100 mA the Maximum
+            ' is 19 and the Value is 10. Scrolling to 0 raises the offset by 10 * 100 = 1000 mA.
             VScrollBar1.Value = 1000# / CurrDiv
         Else
             VScrollBar1.Maximum = 9
             ' Non-mA ranges are treated as 1 A per division.
             V6 = 1000
         End If
+        ' Setting Value raises no Scroll event, so the offset follows the bar's zero position here.
+        Vvalue = 0
 
         ReDrawPcur()
 

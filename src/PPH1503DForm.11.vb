@@ -41,6 +41,9 @@ Partial Public Class PPH1503DForm
     End Sub
 
     Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
+        ' Undoing a change while disconnected raises this event again, which has nothing to undo.
+        Static Reverting As Boolean
+        If Reverting Then Exit Sub
 
         If CheckBox2.Checked = True Then
             If IsSendOK = True Then
@@ -59,7 +62,7 @@ Partial Public Class PPH1503DForm
                     PPH.SendCMD("SENS:PCUR:TIME:AUTO")
                 End If
             Else
-                CheckBox2.Checked = False
+                Reverting = True : CheckBox2.Checked = False : Reverting = False
             End If
 
         Else
@@ -72,12 +75,14 @@ Partial Public Class PPH1503DForm
                     SendIntTime(1)
                 End If
             Else
-                CheckBox2.Checked = True
+                Reverting = True : CheckBox2.Checked = True : Reverting = False
             End If
         End If
     End Sub
 
     Private Sub CheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox3.CheckedChanged
+        Static Reverting As Boolean
+        If Reverting Then Exit Sub
         If CheckBox3.Checked = True Then
             If IsSendOK = True Then
                 NumPulseintTime2.Enabled = False
@@ -92,7 +97,7 @@ Partial Public Class PPH1503DForm
                     PPH.SendCMD("SENS2:PCUR:TIME:AUTO")
                 End If
             Else
-                CheckBox3.Checked = False
+                Reverting = True : CheckBox3.Checked = False : Reverting = False
             End If
         Else
             If IsSendOK = True Then
@@ -103,7 +108,7 @@ Partial Public Class PPH1503DForm
                     SendIntTime(2)
                 End If
             Else
-                CheckBox3.Checked = True
+                Reverting = True : CheckBox3.Checked = True : Reverting = False
             End If
         End If
     End Sub
@@ -270,7 +275,9 @@ Partial Public Class PPH1503DForm
             D(n) = DataAll(1, n) * 25 / tempPGV
         Next
 
-        DrawPragram(Pic1.CreateGraphics)
+        Using g As Graphics = Pic1.CreateGraphics
+            DrawPragram(g)
+        End Using
     End Sub
 
     Private Sub cobProgramCurr_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobProgramCurr.SelectedIndexChanged
@@ -291,7 +298,9 @@ Partial Public Class PPH1503DForm
         For n = 0 To numStep.Value - 1
             DA(n) = DataAll(2, n) * 25 / tempPGC
         Next
-        DrawPragram(Pic1.CreateGraphics)
+        Using g As Graphics = Pic1.CreateGraphics
+            DrawPragram(g)
+        End Using
 
     End Sub
 
@@ -329,7 +338,9 @@ Partial Public Class PPH1503DForm
     End Sub
 
     Private Sub PulseCurrentTool()
-        ' Clearing RealtimeStart ends a running capture in ButRun_Click at its next sample.
+        ' Clearing RealtimeStart ends a running capture in ButRun_Click at its next sample, so
+        ' Stop's handler gives back what the capture locked.
+        If RealtimeStart Then ButStop_Click(ButStop, EventArgs.Empty)
         RealtimeStart = False
         Me.Panel3.Visible = False
         Timer4.Enabled = False
@@ -417,9 +428,16 @@ Partial Public Class PPH1503DForm
         Catch ex As Exception
             ZoomOK = False
             RealtimeStart = False
+            Timer4.Enabled = False
             ButRun.Enabled = True
             ButSetting.Enabled = True
+            ButData.Enabled = True
             ActionToolStripMenuItem.Enabled = True
+            ' The channel buttons return as after a run: the captured channel's is locked.
+            ButtonPCWCH1.FlatStyle = If(PictureBox1DataControl = 1, FlatStyle.Flat, FlatStyle.Standard)
+            ButtonPCWCH2.FlatStyle = If(PictureBox1DataControl = 1, FlatStyle.Standard, FlatStyle.Flat)
+            ButtonPCWCH1.Enabled = PictureBox1DataControl <> 1
+            ButtonPCWCH2.Enabled = PictureBox1DataControl = 1
             MessageBox.Show("Connection Error!")
         End Try
     End Sub
@@ -458,12 +476,8 @@ Partial Public Class PPH1503DForm
             ' The text is rotated to draw the y-axis title vertically. It is rotated back before
             ' any other text is drawn.
             MP.MyGraphic.RotateTransform(-90)
-            If RealCycleTime > 1000 Then
-                MP.MyGraphic.DrawString("I(A)", FD, SBY, -195, 1)
-            Else
-                MP.MyGraphic.DrawString("I(mA)", FD, SBY, -195, 1)
-
-            End If
+            ' Readings are plotted in mA at every cycle time, as the Y range is set.
+            MP.MyGraphic.DrawString("I(mA)", FD, SBY, -195, 1)
             MP.MyGraphic.RotateTransform(90)
             MP.MyGraphic.DrawString("Time(S)", FD, SBY, 270, 395)
             SBY = New SolidBrush(Color.GreenYellow)
@@ -504,7 +518,7 @@ Partial Public Class PPH1503DForm
             For xi = 35 To 325 Step 35
                 MP.MyGraphic.DrawLine(pn, 0, xi, 5000, xi)
             Next
-            If RealCount > 2 Then
+            If RealCount > 1 Then
                 pn.Color = Color.Red
                 pn.DashStyle = Drawing2D.DashStyle.Solid
 

@@ -41,11 +41,8 @@ Partial Public Class PPH1503DForm
             ' because the axes are rotated. The +90 below undoes it before the horizontal labels
             ' are drawn.
             MP.MyGraphic.RotateTransform(-90)
-            If RealCycleTime > 1000 Then
-                MP.MyGraphic.DrawString("I(A)", My_Font, My_Brush, -195, 1)
-            Else
-                MP.MyGraphic.DrawString("I(mA)", My_Font, My_Brush, -195, 1)
-            End If
+            ' Readings are plotted in mA at every cycle time, as the Y range is set.
+            MP.MyGraphic.DrawString("I(mA)", My_Font, My_Brush, -195, 1)
 
             ' Transforms compose, so this rotation must come before the TranslateTransform and
             ' ScaleTransform calls below.
@@ -159,8 +156,9 @@ Partial Public Class PPH1503DForm
     Private Sub Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer4.Tick
         Try
             If RealtimeStart = True Then
-                DrawRealTime(PictureBox1.CreateGraphics)
-
+                Using g As Graphics = PictureBox1.CreateGraphics
+                    DrawRealTime(g)
+                End Using
             End If
 
         Catch ex As Exception
@@ -391,8 +389,8 @@ Partial Public Class PPH1503DForm
         PPH.SendQuery("sour:res?", rstring)
 
         ' Val parses only a leading number with '.' as the decimal mark, and gives 0 for text that
-        ' is not numeric.
-        NumericUpDownResistance.Value = Val(rstring)
+        ' is not numeric. A failed query leaves rstring empty and the control as it was.
+        If rstring <> "" Then NumericUpDownResistance.Value = Val(rstring)
     End Sub
 #End Region
 

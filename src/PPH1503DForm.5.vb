@@ -320,7 +320,7 @@ Partial Public Class PPH1503DForm
         Dim ReceiveData As String
         Dim ReceiveData_Voltage As String = ""
         ReceiveData = ""
-        ' Errors are skipped, so the voltage label is still rewritten when the query fails.
+        ' Errors are skipped; a failed query leaves the reply empty and the label as it was.
         On Error Resume Next
         'measure DAC Volt
         PPH.SendQuery("meas:volt?", ReceiveData_Voltage)
@@ -330,7 +330,7 @@ Partial Public Class PPH1503DForm
             Sendtype = "sens:func " & cobType.Text
             SendCurrType()
         End If
-        LabelSourceVolt.Text = Format((Math.Round(Val(ReceiveData_Voltage), 3)), "0.000") & " V"
+        If ReceiveData_Voltage <> "" Then LabelSourceVolt.Text = Format((Math.Round(Val(ReceiveData_Voltage), 3)), "0.000") & " V"
     End Sub
 
     Public Sub ReadNrv2()
@@ -346,7 +346,7 @@ Partial Public Class PPH1503DForm
             Sendtype = "sens2:func " & cobType2.Text
             SendCurrType()
         End If
-        LabelSourceVolt2.Text = Format((Math.Round(Val(ReceiveData_Voltage), 3)), "0.000") & " V"
+        If ReceiveData_Voltage <> "" Then LabelSourceVolt2.Text = Format((Math.Round(Val(ReceiveData_Voltage), 3)), "0.000") & " V"
     End Sub
 
     Public Sub ReadDVM()

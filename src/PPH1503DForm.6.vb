@@ -55,8 +55,8 @@ Partial Public Class PPH1503DForm
             NumVolt2.Value = Val(result)
             Call ReadNrv2()
         Catch ex As Exception
-            ' Unlike the other read routines, a failure here only shows the message and keeps the
-            ' connection.
+            PPH.disconnect()
+            IsSendOK = False
             MsgBox("Connected Error!")
         End Try
     End Sub
@@ -68,6 +68,7 @@ Partial Public Class PPH1503DForm
 
         ' Drawing through CreateGraphics does not persist; it is erased whenever the PictureBox
         ' repaints.
+        If pic IsNot Nothing Then pic.Dispose()
         pic = PictureBox1.CreateGraphics              '創建畫布
         pic.Clear(Color.White)    '清除畫布
         MYpen = New Pen(Color.Black, 1)    '設定畫筆
@@ -257,11 +258,13 @@ Partial Public Class PPH1503DForm
 
                 ' Write the Dynamic Update Table.
                 For index As Integer = 0 To Steps - 1
-                    CSV.WriteLine(PointArray(1, index) & "," & PointArray(2, index) & "," & PointArray(0, index) & ",")
+                    CSV.WriteLine(PointArray(1, index).ToString(cultureFormat) & "," & PointArray(2, index).ToString(cultureFormat) & "," & PointArray(0, index).ToString(cultureFormat) & ",")
                 Next
 
             Catch ex As Exception
                 MsgBox(ex.ToString)
+                ' The caller then reports no save.
+                DataError = True
             Finally
 
                 '  Close the file.

@@ -46,17 +46,18 @@ Partial Public Class PPH1503DForm
                     For i = 0 To numStep.Value - 1   '掃描step中的目標值
                         Application.DoEvents()
                         ' Each step is tried up to four times (j = 0 to 3). An ACK ends the
-                        ' retries, and the fourth failure aborts the whole upload.
+                        ' retries, and the fourth failure aborts the whole upload through the
+                        ' error path below.
                         For j = 0 To 3
                             ' Each step goes out as index, then DataAll row 1, row 0 and row 2, so
                             ' the order of rows in DataAll must match what the step command
                             ' expects. Step numbers start at 1 while the array column starts at 0.
-                            PPH.SendQuery("trig:ext:step " & i + 1 & "," & DataAll(1, i) & "," & DataAll(0, i) & "," & DataAll(2, i), ReadData) '把VI值寫入Step，寫完會回傳ACK
+                            PPH.SendQuery("trig:ext:step " & i + 1 & "," & DataAll(1, i).ToString(cultureFormat) & "," & DataAll(0, i).ToString(cultureFormat) & "," & DataAll(2, i).ToString(cultureFormat), ReadData) '把VI值寫入Step，寫完會回傳ACK
                             ReadData = Replace(ReadData, Chr(10), "")
                             If ReadData = "ACK" Then Exit For
                             If j >= 3 Then  '若重複三次都失敗，顯示錯誤
                                 MsgBox("Error !")
-                                Exit Sub
+                                Throw New Exception("Step " & i + 1 & " was not acknowledged.")
                             End If
                         Next
                     Next
@@ -64,6 +65,8 @@ Partial Public Class PPH1503DForm
                     ' has been acknowledged.
                     PPH.SendCMD("OUTPut ON")
                     PPH.SendCMD("TRIG:EXT:ENAB ON")
+                Else
+                    Throw New Exception("The step buffer was not acknowledged.")
                 End If
                 ToolStripStatusLabel.Text = "Running"
                 ButtonStopprogram.Enabled = True
@@ -72,6 +75,7 @@ Partial Public Class PPH1503DForm
                 PPH.disconnect() '中斷連線
                 IsSendOK = False
                 MsgBox("Connected Error!")
+                Throw New Exception("Connected Error!")
             End If
         Catch ee As Exception
 
@@ -100,6 +104,7 @@ Partial Public Class PPH1503DForm
             ButtonView.Enabled = True
             ButtonSource.Enabled = True
         Catch e1 As Exception
+            MsgBox("Connected Error!")
             Exit Sub
         End Try
 
@@ -136,6 +141,7 @@ Partial Public Class PPH1503DForm
             '偵測錯誤跳出
             If DataError = True Then Exit Sub
             WriteToFile(SaveFileName, DataAll, numStep.Value)
+            If DataError = True Then Exit Sub
             MsgBox("The Data is saved to " & SaveFileName & Chr(34) & ".")
         End If
     End Sub
@@ -425,8 +431,13 @@ Partial Public Class PPH1503DForm
 
 
         Dim BufRead As String = ""
+        Dim SendOK As Boolean = IsSendOK
 
-        If PictureBox1DataControl = 1 Then PictureBox1.CreateGraphics.Clear(Color.White) 'PictureBox清空所有資料，每按一次清除
+        If PictureBox1DataControl = 1 Then 'PictureBox清空所有資料，每按一次清除
+            Using g As Graphics = PictureBox1.CreateGraphics
+                g.Clear(Color.White)
+            End Using
+        End If
 
         SVICH1ToolStripMenuItem.Enabled = False
 
@@ -503,7 +514,7 @@ Partial Public Class PPH1503DForm
             LabelPulseAver.Visible = True
             NumPulseAver.Visible = True
 
-            IsSendOK = True
+            IsSendOK = SendOK
 
             cobRang.Text = "5A(5A or 10A)"
             ReadPcur(1)
@@ -564,7 +575,7 @@ Partial Public Class PPH1503DForm
             LabelPulseAver.Visible = False
             NumPulseAver.Visible = False
 
-            IsSendOK = True
+            IsSendOK = SendOK
 
             cobRang.Text = "5A(5A or 10A)"
 

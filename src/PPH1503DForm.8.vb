@@ -8,11 +8,14 @@ Partial Public Class PPH1503DForm
     ''' </summary>
     Private Sub ComboBox3_0_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobType2.SelectedIndexChanged
         Dim Rtn As String = ""
+        Dim SendOK As Boolean = IsSendOK
 
         ' Only touches the shared picture and the data-load button when channel 2 is the one
         ' displayed.
         If PictureBox1DataControl = 2 Then
-            PictureBox1.CreateGraphics.Clear(Color.White)
+            Using g As Graphics = PictureBox1.CreateGraphics
+                g.Clear(Color.White)
+            End Using
         End If
         SVICH2ToolStripMenuItem.Enabled = False
         If PictureBox1DataControl = 2 Then
@@ -127,9 +130,9 @@ Partial Public Class PPH1503DForm
             GroupBoxPulse2.Text = "Pulse Current Setting"
             LabelPulseAver2.Visible = True
             NumPulseAver2.Visible = True
-            ' Sending is re-enabled before the range text is set, so the range handler sends the
-            ' channel 2 fixed range.
-            IsSendOK = True
+            ' Sending is restored before the range text is set, so on a connected panel the range
+            ' handler sends the channel 2 fixed range.
+            IsSendOK = SendOK
             cobRang2.Text = CH2_Current_TEXT + "A"
             ReadPcur(2)
             DVM_Timer2.Enabled = True
@@ -179,7 +182,7 @@ Partial Public Class PPH1503DForm
             GroupBoxPulse2.Text = "LONG INT Setting"
             LabelPulseAver2.Visible = False
             NumPulseAver2.Visible = False
-            IsSendOK = True
+            IsSendOK = SendOK
             cobRang2.Text = CH2_Current_TEXT + "A"
             ReadLint(2)
 

@@ -121,12 +121,13 @@ Partial Public Class PPH1503DForm
                     End If
                 End If
             End If
-            ' An exception skips this, so the timers stay closed and the button stays disabled
-            ' after a failed load.
             AllTimerREOpen()
             ButtonDataload.Enabled = True
         Catch EX As Exception
             MsgBox("Connect Error!")
+            ' A failed load gives back the timers and the button as well.
+            AllTimerREOpen()
+            ButtonDataload.Enabled = True
             Exit Sub
         End Try
 

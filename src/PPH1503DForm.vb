@@ -158,9 +158,9 @@ Partial Public Class PPH1503DForm
     ''' </summary>
     Dim cultureFormat As New System.Globalization.CultureInfo("en-US")
 
-    Private Declare Function QueryPerformanceCounter Lib "kernel32" (ByRef lpPerformanceCount As Long) As Long
-    Private Declare Function QueryPerformanceFrequency Lib "kernel32" (ByRef lpFrequency As Long) As Long
-    Public Declare Function GetTickCount Lib "kernel32" Alias "GetTickCount" () As Long
+    Private Declare Function QueryPerformanceCounter Lib "kernel32" (ByRef lpPerformanceCount As Long) As Integer
+    Private Declare Function QueryPerformanceFrequency Lib "kernel32" (ByRef lpFrequency As Long) As Integer
+    Public Declare Function GetTickCount Lib "kernel32" Alias "GetTickCount" () As UInteger
     ''' <summary>
     ''' This holds the performance counter frequency in ticks per second. Elapsed seconds are the
     ''' counter difference divided by it; for example, 2,500,000 ticks at 10,000,000 per second is

@@ -31,8 +31,8 @@ Public Class PPH1503DataForm
                 End If
                 Dim cc As Single
                 cc = 0
-                maxcurr = CInt(RealCurr(0))
-                mincurr = CInt(RealCurr(0))
+                maxcurr = 0
+                mincurr = 0
                 ' Clear keeps the uncommitted new row, which the grid does not let be removed.
                 Me.DataGridView1.Rows.Clear()
                 For i = 0 To j - 1
@@ -88,7 +88,7 @@ Public Class PPH1503DataForm
                     sw.WriteLine("Time(ms):,Current(A):,,")
 
                     For i = 0 To j - k - 1
-                        sw.WriteLine(CStr((i + k) * RealCycleTime) + "," + CStr(RealCurr(i + k)) + ",")
+                        sw.WriteLine(CStr((i + k) * RealCycleTime) + "," + RealCurr(i + k).ToString(Globalization.CultureInfo.InvariantCulture) + ",")
                     Next
                 Catch ex As Exception
                     MsgBox(ex.ToString)
@@ -210,7 +210,9 @@ Public Class PPH1503DataForm
             RealCurr(j) = CSng(Me.DataGridView1.CurrentCell.Value)
         Next
 
-        PPH1503Form.DrawZoomPix(PPH1503Form.PictureBox1.CreateGraphics)
+        Using g As Graphics = PPH1503Form.PictureBox1.CreateGraphics
+            PPH1503Form.DrawZoomPix(g)
+        End Using
     End Sub
 
     Private Sub MaxTB_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MaxTB.DoubleClick

@@ -254,10 +254,10 @@ Partial Public Class PPH1503Form
                 cmdmod = " A"
                 LabelSourceCurr.Text = Format(Math.Round(Val(CRead), 4), "0.0000") + cmdmod
             Else
-                ' CDbl throws on an empty or non-numeric reply, and the empty Catch below then
+                ' Parse throws on an empty or non-numeric reply, and the empty Catch below then
                 ' leaves the label unchanged. For example, 0.00005 fails the test and shows as
-                ' 0.0500mA.
-                If CDbl(CRead) >= 0.0001 Then
+                ' 0.0500mA. cultureFormat reads the reply's "." whatever the PC's locale is.
+                If Double.Parse(CRead, cultureFormat) >= 0.0001 Then
                     cmdmod = " A"
                     LabelSourceCurr.Text = Format(Math.Round(Val(CRead), 4), "0.0000") + cmdmod
                 Else
@@ -281,8 +281,7 @@ Partial Public Class PPH1503Form
     Sub ReadNrv()
         Dim CRead As String = ""
 
-        ' Errors are skipped, so a failed query still updates the label with Val("") = 0, shown as
-        ' 0.000 V.
+        ' Errors are skipped; a failed query leaves CRead empty and the label at its last reading.
         On Error Resume Next
         PPH.SendQuery("meas:volt?", CRead)
         If cobType.Text = "V AND I" Then
@@ -291,7 +290,7 @@ Partial Public Class PPH1503Form
             Sendtype = "sens:func " + cobType.Text
             SendCurrType()
         End If
-        LabelSourceVolt.Text = Format(Math.Round(Val(CRead), 3), "0.000") + " V"
+        If CRead <> "" Then LabelSourceVolt.Text = Format(Math.Round(Val(CRead), 3), "0.000") + " V"
     End Sub
 
     Sub ReadDVM()

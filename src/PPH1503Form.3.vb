@@ -15,6 +15,7 @@ Partial Public Class PPH1503Form
         Dim BlackBrush As New SolidBrush(Color.Black) '定义填充大小
         Dim FN As Font
         FN = New Font("Arial", 8)
+        If Pic IsNot Nothing Then Pic.Dispose()
         Pic = PictureBox1.CreateGraphics()
         Pic.Clear(Color.White)
         MYpen = New Pen(Color.Black, 1)
@@ -146,14 +147,16 @@ Partial Public Class PPH1503Form
             Try
                 ' The file layout must match ReadFile: limit line, steps line, column titles, then
                 ' one "n,time,voltage," row per step.
-                FileHandle.WriteLine("LimitCurrent(A):" & "," & Current & ",")
+                FileHandle.WriteLine("LimitCurrent(A):" & "," & Current.ToString(cultureFormat) & ",")
                 FileHandle.WriteLine("Steps:" & "," & Steps & ",")
                 FileHandle.WriteLine("Step" & "," & "Time(s)" & "," & "Voltage(v),,")
                 For I = 0 To Steps - 1
-                    FileHandle.WriteLine(I + 1 & "," & PointArray(0, I) & "," & PointArray(1, I) & ",")
+                    FileHandle.WriteLine(I + 1 & "," & PointArray(0, I).ToString(cultureFormat) & "," & PointArray(1, I).ToString(cultureFormat) & ",")
                 Next
             Catch ex As Exception
                 MsgBox(ex.ToString)
+                ' The caller then reports no save.
+                DataError = True
             Finally
                 FileHandle.Close()
             End Try
@@ -265,11 +268,12 @@ Partial Public Class PPH1503Form
         Dim LimitCurrent As Single
         Dim FileOK As Boolean
         Dim FileHandle As StreamReader = Nothing
+        Dim HeadHandle As StreamReader = Nothing
 
         Dim J As Integer = -2
         If (Trim(FileName) <> "") And My.Computer.FileSystem.FileExists(FileName) Then
             Try
-                Dim HeadHandle As StreamReader = New StreamReader(FileName, False)
+                HeadHandle = New StreamReader(FileName, False)
                 Do While ((HeadHandle.Peek() > 0) And (J < 0))
                     If J < 0 Then
                         RowLine = HeadHandle.ReadLine()
@@ -277,8 +281,9 @@ Partial Public Class PPH1503Form
                         Select Case LCase(Trim(Replace(LineElements(0), " ", "")))
                             Case "limitcurrent(a):", "limitcurrent(a)"
                                 ' AllowDecimalPoint accepts no sign, exponent or thousands
-                                ' separator, and parsing follows the current culture.
-                                LimitCurrent = Single.Parse(LineElements(1), NumberStyles.AllowDecimalPoint)
+                                ' separator, and cultureFormat reads the "." that WriteToFile
+                                ' writes.
+                                LimitCurrent = Single.Parse(LineElements(1), NumberStyles.AllowDecimalPoint, cultureFormat)
                             Case "steps:", "steps"
                                 ST = Long.Parse(LineElements(1), NumStyle)
                                 If ST > 0 And ST <= 20 Then
@@ -312,7 +317,7 @@ Partial Public Class PPH1503Form
                         LineElements = Split(RowLine, ",")
                         Select Case LCase(Trim(Replace(LineElements(0), " ", "")))
                             Case "limitcurrent(a):", "limitcurrent(a)"
-                                LimitCurrent = Single.Parse(LineElements(1), NumberStyles.AllowDecimalPoint)
+                                LimitCurrent = Single.Parse(LineElements(1), NumberStyles.AllowDecimalPoint, cultureFormat)
 
                             Case "steps:", "steps"
                                 ST = Long.Parse(LineElements(1), NumStyle)
@@ -340,6 +345,7 @@ Partial Public Class PPH1503Form
             Catch ex As Exception
                 MsgBox(ex.ToString)
             Finally
+                If Not HeadHandle Is Nothing Then HeadHandle.Close()
                 If Not FileHandle Is Nothing Then
                     FileHandle.Close()
                 End If
@@ -462,18 +468,18 @@ Partial Public Class PPH1503Form
                         Application.DoEvents()
                         Do
                             '停止更新时间不能太长。无输出时，测试 2010-10-18
-                            PPH.SendQuery("trig:ext:step " & I + 1 & "," & DataAll(1, I) & "," & DataAll(0, I), StepNum)
+                            PPH.SendQuery("trig:ext:step " & I + 1 & "," & DataAll(1, I).ToString(cultureFormat) & "," & DataAll(0, I).ToString(cultureFormat), StepNum)
                             StepNum = Replace(StepNum, vbLf, "")
                             If StepNum = "ACK" Then
 
                                 Exit Do
                             Else
                                 ' SendErr runs 0 to 3 before giving up, so each step gets up to
-                                ' four attempts.
+                                ' four attempts; the error path below then frees the buttons.
                                 If SendErr >= 3 Then
                                     MsgBox("Error !")
 
-                                    Return
+                                    Throw New Exception("Step " & I + 1 & " was not acknowledged.")
                                 End If
                                 SendErr = SendErr + 1
                             End If
@@ -485,6 +491,8 @@ Partial Public Class PPH1503Form
                     PPH.SendCMD("OUTPut ON")
                     PPH.SendCMD("TRIG:EXT:ENAB ON")
 
+                Else
+                    Throw New Exception("The step buffer was not acknowledged.")
                 End If
 
                 ToolStripStatusLabel.Text = "Running"
@@ -493,7 +501,7 @@ Partial Public Class PPH1503Form
                 ToolStripStatusLabel.Text = "Send Successful!"
             Else
                 MsgBox("Connected Error!")
-
+                Throw New Exception("Connected Error!")
             End If
 
         Catch ex As Exception
@@ -520,6 +528,7 @@ Partial Public Class PPH1503Form
             ButtonView.Enabled = True
             ButtonSource.Enabled = True
         Catch ex As Exception
+            MsgBox("Connected Error!")
         End Try
 
     End Sub
@@ -555,6 +564,7 @@ Partial Public Class PPH1503Form
             End If
 
             WriteToFile(FileName, DataAll, NumericUpDown6.Value(), CInt(numStep.Value))
+            If DataError = True Then Return
             MsgBox("The Data is saved to " & FileName & """.")
         End If
     End Sub

@@ -116,10 +116,13 @@ Partial Public Class PPH1503Form
     End Sub
     Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobType.SelectedIndexChanged
         Dim tempstring As String = ""
+        Dim SendOK As Boolean = IsSendOK
         ' Pending paints are processed first so the clear is not overdrawn. A CreateGraphics clear
         ' is not kept and is lost on the next repaint.
         Application.DoEvents()
-        PictureBox1.CreateGraphics.Clear(Color.White)
+        Using g As Graphics = PictureBox1.CreateGraphics
+            g.Clear(Color.White)
+        End Using
 
         SaveVANDIToolStripMenuItem.Enabled = False
         ButtonDataload.Enabled = False
@@ -211,9 +214,9 @@ Partial Public Class PPH1503Form
             GroupBoxPulse.Text = "Pulse Current Setting"
             LabelPulseAver.Visible = True
             NumPulseAver.Visible = True
-            ' IsSendOK is turned back on before cobRang.Text is set, so the range handler does
-            ' send the 5A range.
-            IsSendOK = True
+            ' IsSendOK is restored before cobRang.Text is set, so on a connected panel the range
+            ' handler does send the 5A range.
+            IsSendOK = SendOK
             cobRang.Text = "5A"
             ReadPcur()
         ElseIf cobType.Text = "LINTegration" Then
@@ -258,7 +261,7 @@ Partial Public Class PPH1503Form
             GroupBoxPulse.Text = "LONG INT Setting"
             LabelPulseAver.Visible = False
             NumPulseAver.Visible = False
-            IsSendOK = True
+            IsSendOK = SendOK
             cobRang.Text = "5A"
             ReadLint()
 

@@ -189,6 +189,9 @@ Partial Public Class PPH1503Form
             HScrollBar1.Maximum = 9
             Tms = "ms"
         End If
+        ' A new window size starts again from the first sample: bar, offset and time labels.
+        HScrollBar1.Value = 0
+        Hvalue = 0 : Szoom = 0
         ReDrawPcur()
         If TimeCurrTimer2 = 0 Then
             Timer2.Enabled = True
@@ -298,7 +301,9 @@ Partial Public Class PPH1503Form
                         End If
                     End If
                 End If
-                DrawZoomPix(PictureBox1.CreateGraphics)
+                Using g As Graphics = PictureBox1.CreateGraphics
+                    DrawZoomPix(g)
+                End Using
             End If
 
         Catch ex As Exception
@@ -335,6 +340,8 @@ Partial Public Class PPH1503Form
             VScrollBar1.Maximum = 9
             V6 = 1000
         End If
+        ' Setting Value raises no Scroll event, so the offset follows the bar's zero position here.
+        Vvalue = 0
         ReDrawPcur()
         If TimeCurrTimer2 = 0 Then
             Timer2.Enabled = True
@@ -376,6 +383,9 @@ Partial Public Class PPH1503Form
     End Sub
 
     Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
+        ' Undoing a change while disconnected raises this event again, which has nothing to undo.
+        Static Reverting As Boolean
+        If Reverting Then Exit Sub
         If CheckBox2.Checked Then
             If IsSendOK Then
                 NumPulseintTime.Enabled = False
@@ -390,7 +400,7 @@ Partial Public Class PPH1503Form
                     PPH.SendCMD("SENS:PCUR:TIME:AUTO")
                 End If
             Else
-                CheckBox2.Checked = False
+                Reverting = True : CheckBox2.Checked = False : Reverting = False
             End If
         Else
             If IsSendOK Then
@@ -401,7 +411,7 @@ Partial Public Class PPH1503Form
                     SendIntTime()
                 End If
             Else
-                CheckBox2.Checked = True
+                Reverting = True : CheckBox2.Checked = True : Reverting = False
             End If
 
         End If
@@ -527,7 +537,9 @@ Partial Public Class PPH1503Form
             D(i) = DataAll(1, i) * 25 / Scale
         Next
 
-        DrawPragram(Pic1.CreateGraphics)
+        Using g As Graphics = Pic1.CreateGraphics
+            DrawPragram(g)
+        End Using
     End Sub
 
     Private Sub ContentsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContentsToolStripMenuItem.Click

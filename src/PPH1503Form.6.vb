@@ -43,7 +43,9 @@ Partial Public Class PPH1503Form
         PulseCurrentTool()
     End Sub
     Private Sub PulseCurrentTool()
-        ' Clearing the flag also ends a running ButRun loop on its next pass.
+        ' Clearing the flag also ends a running ButRun loop on its next pass, so the buttons that
+        ' the run locked come back here.
+        If RealtimeStart Then ButRun.Enabled = True : ButSetting.Enabled = True : ButData.Enabled = True : ActionToolStripMenuItem.Enabled = True
         RealtimeStart = False
         Panel3.Visible = False
         Timer4.Enabled = False
@@ -118,6 +120,7 @@ Partial Public Class PPH1503Form
             RealtimeStart = False
             ButRun.Enabled = True
             ButSetting.Enabled = True
+            ButData.Enabled = True
             ActionToolStripMenuItem.Enabled = True
             MessageBox.Show("Connection Error!")
         End Try
@@ -156,11 +159,8 @@ Partial Public Class PPH1503Form
             ' text is drawn.
             MP.MyGraphic.RotateTransform(-90)
 
-            If RealCycleTime > 1000 Then
-                MP.MyGraphic.DrawString("I(A)", myfont, SBrush, -195, 1)
-            Else
-                MP.MyGraphic.DrawString("I(mA)", myfont, SBrush, -195, 1)
-            End If
+            ' Readings are plotted in mA at every cycle time, as the Y range is set.
+            MP.MyGraphic.DrawString("I(mA)", myfont, SBrush, -195, 1)
             MP.MyGraphic.RotateTransform(90)
             MP.MyGraphic.DrawString("Time(S)", myfont, SBrush, 270, 395)
             SBrush = New SolidBrush(Color.GreenYellow)
@@ -207,7 +207,7 @@ Partial Public Class PPH1503Form
                 MP.MyGraphic.DrawLine(LinePen, 0, i, 5000, i)
             Next i
             ' Segments join sample i to sample i + 1, so at least two samples are needed.
-            If RealCount > 2 Then
+            If RealCount > 1 Then
 
 
                 LinePen.Color = Color.Red
@@ -261,11 +261,8 @@ Partial Public Class PPH1503Form
 
             MP.MyGraphic.RotateTransform(-90)
 
-            If RealCycleTime > 1000 Then
-                MP.MyGraphic.DrawString("I(A)", myfont, SBrush, -195, 1)
-            Else
-                MP.MyGraphic.DrawString("I(mA)", myfont, SBrush, -195, 1)
-            End If
+            ' Readings are plotted in mA at every cycle time, as the Y range is set.
+            MP.MyGraphic.DrawString("I(mA)", myfont, SBrush, -195, 1)
             MP.MyGraphic.RotateTransform(90)
             MP.MyGraphic.DrawString("Time(S)", myfont, SBrush, 270, 395)
             SBrush = New SolidBrush(Color.GreenYellow)
@@ -358,7 +355,11 @@ Partial Public Class PPH1503Form
 
             ' This draws straight onto the control, so the picture is not kept when the control
             ' repaints.
-            If RealtimeStart = True Then DrawRealTime(PictureBox1.CreateGraphics())
+            If RealtimeStart = True Then
+                Using g As Graphics = PictureBox1.CreateGraphics()
+                    DrawRealTime(g)
+                End Using
+            End If
 
         Catch ex As Exception
             ' Stop the timer so a failing draw does not open a message box on every tick.

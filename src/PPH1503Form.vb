@@ -70,13 +70,13 @@ Partial Public Class PPH1503Form
     ''' the difference of two counts divided by the frequency from QueryPerformanceFrequency; for
     ''' example, a frequency of 10,000,000 and a difference of 25,000 give 2.5 ms.
     ''' </summary>
-    Private Declare Function QueryPerformanceCounter Lib "kernel32" (ByRef lpPerformanceCount As Long) As Long
-    Private Declare Function QueryPerformanceFrequency Lib "kernel32" (ByRef lpFrequency As Long) As Long
+    Private Declare Function QueryPerformanceCounter Lib "kernel32" (ByRef lpPerformanceCount As Long) As Integer
+    Private Declare Function QueryPerformanceFrequency Lib "kernel32" (ByRef lpFrequency As Long) As Integer
     ''' <summary>
     ''' GetTickCount gives milliseconds since Windows started in a 32-bit value, which wraps to zero
     ''' after 2^32 ms (about 49.7 days).
     ''' </summary>
-    Public Declare Function GetTickCount Lib "kernel32" () As Long
+    Public Declare Function GetTickCount Lib "kernel32" () As UInteger
 
     Dim PerformFreq As Long
     Dim ch As Boolean = False

@@ -14,7 +14,7 @@ Imports System.IO.Ports
 Public Class PPHCOM
     Inherits System.Windows.Forms.Control
 
-    Public Declare Function timeGetTime Lib "winmm.dll" () As Int64
+    Public Declare Function timeGetTime Lib "winmm.dll" () As UInt32
     Declare Function QueryPerformanceCounter Lib "Kernel32" (ByRef X As Int64) As Int16 
     Declare Function QueryPerformanceFrequency Lib "Kernel32" (ByRef X As Int64) As Int16
     Private PerformFreq As Int64
@@ -97,7 +97,7 @@ Public Class PPHCOM
             If InStr(Res, "," + Model_name + ",", CompareMethod.Text) Then
                 Return (True)
             Else
-                If bnisOpen Then mbSession.Dispose()
+                If bnisOpen Then mbSession.Dispose() : bnisOpen = False
                 Return (False)
             End If
 
@@ -109,6 +109,7 @@ Public Class PPHCOM
 
                 Delay(100)
                 mbSession.Dispose()
+                bnisOpen = False
 
             End If
         Catch ex As Exception
@@ -202,7 +203,7 @@ Public Class PPHCOM
             mbSession.Write(Command + DefaultSuffix)
 
 
-            Delay(50)
+            Delay(Delay_mS)
             Res = mbSession.ReadString()
 
 
@@ -287,6 +288,7 @@ Public Class PPHCOM
 
         Catch ex As Exception
             ErrMessage.Message += ex.Message
+            mySerial.Close()
             bConnected = False
             Throw ex
 

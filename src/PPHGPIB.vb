@@ -21,7 +21,7 @@ Public Class PPHGPIB
 
     <Runtime.InteropServices.DllImport("winmm.dll", _
                         EntryPoint:="timeGetTime", ExactSpelling:=True, SetLastError:=True, CharSet:=Runtime.InteropServices.CharSet.Ansi)> _
-                        Public Shared Function timeGetTime() As Long
+                        Public Shared Function timeGetTime() As UInteger
     End Function
 
     <Runtime.InteropServices.DllImport("Kernel32", _
@@ -106,7 +106,7 @@ Public Class PPHGPIB
                 ElseIf ExceptionName = "IOException" Then
                 Else
                     ' The session is disposed before the exception goes to the caller.
-                    If bnisOpen = True Then mbSession.Dispose()
+                    If bnisOpen = True Then mbSession.Dispose() : bnisOpen = False
                     Throw ex
                 End If
             End Try
@@ -116,7 +116,7 @@ Public Class PPHGPIB
         If InStr(IDN, "," + streee + ",", CompareMethod.Text) Then
             Return True
         Else
-            If bnisOpen = True Then mbSession.Dispose()
+            If bnisOpen = True Then mbSession.Dispose() : bnisOpen = False
             Return False
         End If
 
@@ -128,6 +128,7 @@ Public Class PPHGPIB
 
                 Me.Delay(100)
                 mbSession.Dispose()
+                bnisOpen = False
 
             End If
         Catch ex As Exception
@@ -299,12 +300,12 @@ Public Class PPHGPIB
     Public Function GetIDN() As String
         Dim valueRead As String = ""
 
-        ' This timeout stays on the session for every later read, not only this query.
-        mbSession.IOTimeout = NationalInstruments.NI4882.TimeoutValue.T100ms
         'Test if the port is open
         If bnisOpen = False Then
             Throw New Exception("Port Closed")
         End If
+        ' This timeout stays on the session for every later read, not only this query.
+        mbSession.IOTimeout = NationalInstruments.NI4882.TimeoutValue.T100ms
         'Send query, parameters as explained in function definition
         Dim result As Boolean = Me.SendQuery("*IDN?", valueRead)
         Return valueRead

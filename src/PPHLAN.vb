@@ -20,7 +20,7 @@ Public Class PPHLAN
 
     <Runtime.InteropServices.DllImport("winmm.dll", _
                         EntryPoint:="timeGetTime", ExactSpelling:=True, SetLastError:=True, CharSet:=Runtime.InteropServices.CharSet.Ansi)> _
-                        Public Shared Function timeGetTime() As Long
+                        Public Shared Function timeGetTime() As UInteger
 
     End Function
 
@@ -87,6 +87,7 @@ Public Class PPHLAN
             'Try to open the socket. An Exception will be thrown if the instrument is not available
             fRetry = False
             Try
+                Sclient.Close()
                 Sclient = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
                 ' A PortName that is not an IP address makes Parse throw, and Connect rethrows it.
                 MyIp = IPAddress.Parse(strPortName) 'instrument IP address
@@ -107,6 +108,7 @@ Public Class PPHLAN
                     fRetry = True
                 ElseIf ExceptionName = "IOException" Then
                 Else
+                    If IpisOpen = True Then Sclient.Close() : IpisOpen = False
                     Throw ex
                 End If
             End Try
@@ -130,6 +132,7 @@ Public Class PPHLAN
 
                 ' Passing True lets the socket be reused; the 500 ms delay follows the disconnect.
                 Sclient.Disconnect(True)
+                IpisOpen = False
 
                 Me.Delay(500)
             End If
@@ -170,9 +173,13 @@ Public Class PPHLAN
 
             If SendCMD(Command) = True Then
 
-                ' nuqs - 1 drops the last received byte, so a 30-byte reply keeps 29 characters; a
+                ' A reply can arrive in several segments, so receiving goes on until its line
+                ' feed. nuqs - 1 drops that last byte, so a 30-byte reply keeps 29 characters; a
                 ' zero-byte receive gives a length of -1, which Mid rejects with an exception.
-                nuqs = Sclient.ReceiveFrom(recvBuFF, clientport)
+                Do
+                    start = Sclient.Receive(recvBuFF, nuqs, recvBuFF.Length - nuqs, SocketFlags.None)
+                    nuqs = nuqs + start
+                Loop Until start = 0 OrElse recvBuFF(nuqs - 1) = 10
                 valueRead = System.Text.Encoding.ASCII.GetString(recvBuFF)
                 valueRead = Mid(Trim(valueRead), 1, nuqs - 1)
                 isConnected = True

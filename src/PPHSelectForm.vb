@@ -6,12 +6,13 @@ Public Class PPHSelectForm
     End Sub
 
     Private Sub ConfirmButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConfirmButton.Click
+        ' The combo box accepts typed text. A name not in the list opens no form, so the dialog
+        ' stays open for another choice.
+        If ComboBox1.Items.IndexOf(ComboBox1.Text) < 0 Then Exit Sub
         PPHSeriesForm.MenuStrip.Visible = False
         PPHSeriesForm.ToolStrip1.Visible = False
         PPHSeriesForm.StatusStrip.Visible = False
         Me.Visible = False
-        ' The combo box accepts typed text, so a name not in the list opens no form, but this
-        ' dialog still closes.
         If ComboBox1.Text = "PPH-1503" Then
             PPHSeriesForm.Text = "PPH1503"
             PPHSeriesForm.ShowNewActiveFormPPH1503Form(True)

@@ -34,7 +34,7 @@ Public Class PPHSeriesForm
             Application.DoEvents()
 
         Catch ex As Exception
-            MsgBox("Out Of Memory Exception", MsgBoxStyle.OkOnly, "Error")
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Error")
 
         End Try
     End Sub
@@ -49,7 +49,7 @@ Public Class PPHSeriesForm
             Application.DoEvents()
 
         Catch ex As Exception
-            MsgBox("Out Of Memory Exception", MsgBoxStyle.OkOnly, "Error")
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Error")
 
         End Try
     End Sub

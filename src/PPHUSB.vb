@@ -20,7 +20,7 @@ Public Class PPHUSB
     Private ErrMessage As ErrorMessage
     Private Const DefaultSuffix As String = vbCrLf
 
-    Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Declare Function timeGetTime Lib "winmm.dll" () As UInteger
 
     Declare Function QueryPerformanceCounter Lib "Kernel32" (ByRef X As Long) As Short
     Declare Function QueryPerformanceFrequency Lib "Kernel32" (ByRef X As Long) As Short
@@ -48,7 +48,7 @@ Public Class PPHUSB
     ''' <summary>
     ''' Returns True only when the *IDN? reply holds the model name from
     ''' PPHSeriesForm.Get_model_name as a whole comma-separated field. Otherwise the session is
-    ''' disposed and False is returned.
+    ''' disposed, IsOpen turns False and False is returned.
     ''' </summary>
     Public Function Connect() As Boolean
         Dim strGarbageString As String = ""
@@ -115,6 +115,7 @@ Public Class PPHUSB
 
         If bnisOpen Then
             mbSession.Dispose()
+            bnisOpen = False
         End If
 
         Return False
@@ -126,6 +127,7 @@ Public Class PPHUSB
             If bnisOpen Then
                 Delay(100)
                 mbSession.Dispose()
+                bnisOpen = False
             End If
         Catch ex As Exception
             Throw ex
@@ -314,6 +316,7 @@ Public Class PPHUSB
             End If
         Catch ex As Exception
             ErrMessage.Message = ErrMessage.Message + ex.Message
+            serial1.Close()
 
             Send_Query = False
             Throw ex

@@ -82,7 +82,12 @@ Module Instrument
                 If reply IsNot Nothing Then
                     Dim data As Byte() = Encoding.ASCII.GetBytes(reply & vbLf)
                     Try
-                        stream.Write(data, 0, data.Length)
+                        ' A long reply, such as the 5000 pulse values, leaves in 4 KB segments
+                        ' with a short gap between them, as over a real network.
+                        For offset As Integer = 0 To data.Length - 1 Step 4096
+                            If offset > 0 Then Thread.Sleep(5)
+                            stream.Write(data, offset, Math.Min(4096, data.Length - offset))
+                        Next
                     Catch ex As IOException
                         Exit Do
                     End Try
@@ -116,6 +121,14 @@ Module Instrument
             Settings(channel & ":" & path) = value.ToUpperInvariant()
             Return "ACK"
         ElseIf path = "trig:ext:step" Then
+            ' A step is "n,V,t" on the single model and "n,V,t,I" on the dual ones, in plain
+            ' numbers; anything else is refused.
+            Dim fields As String() = value.Split(","c)
+            Dim number As Double
+            If fields.Length <> If(Model.EndsWith("D"), 4, 3) Then Return "ERR"
+            For Each field As String In fields
+                If Not Double.TryParse(field, NumberStyles.Float, CultureInfo.InvariantCulture, number) Then Return "ERR"
+            Next
             Steps.Add(value)
             Return "ACK"
         ElseIf query Then

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports PPH_Series
 Imports PPH_Series.Module1
 
@@ -142,6 +143,25 @@ Public Class DualPanelTests
                 End Sub)
         Assert.Equal("0.3000 A", Run.Get(Function() Panel.LabelSourceDVM.Text))
         Assert.Equal("0.1000 A", Run.Get(Function() Panel.LabelSourceDVM2.Text))
+
+        ' An offset scrolled in on the pulse plot, then another A/div: the plot starts again from
+        ' the bar's zero offset.
+        Dim currDiv As ComboBox = Find(Of ComboBox)("cobCurrdiv")
+        Dim bar As VScrollBar = Find(Of VScrollBar)("VScrollBar1")
+        Run.Run(Sub()
+                    currDiv.SelectedIndex = 3
+                    bar.Value = 0
+                    GetType(ScrollBar).GetMethod("OnScroll", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(bar, {New ScrollEventArgs(ScrollEventType.ThumbPosition, 0)})
+                End Sub)
+        Assert.Equal(1000, Run.Field(Of Integer)(Panel, "Vvalue"))
+        Run.Run(Sub() currDiv.SelectedIndex = 2)
+        Assert.Equal(0, Run.Field(Of Integer)(Panel, "Vvalue"))
+
+        ' A load that loses the instrument gives back its button.
+        Run.Run(Sub() Panel.cobType2.SelectedIndex = Panel.cobType2.Items.IndexOf("PCURrent"))
+        Instrument.Dispose()
+        Assert.Contains("Connect Error!", Run.Run(Sub() Panel.ButtonDataload.PerformClick()))
+        Assert.True(Run.Get(Function() Panel.ButtonDataload.Enabled))
     End Sub
 
     <Fact>
@@ -248,6 +268,16 @@ Public Class DualPanelTests
         Run.Run(Sub() Panel.ButtonStopprogram.PerformClick())
         Assert.Equal("OFF", Instrument.Query("trig:ext:enab?"))
         Assert.Equal("OFF", Instrument.Query("outp?"))
+
+        ' A Stop that can't reach the instrument says so.
+        Instrument.Dispose()
+        Assert.Equal("Connected Error!", Run.Run(Sub() Panel.ButtonStopprogram.PerformClick()))
+        ' A send whose reconnect is refused gives its buttons back.
+        Using other As New InstrumentProcess("PPH1503", 5025)
+            Assert.Equal("Connected Error!", Run.Run(Sub() send.PerformClick()))
+        End Using
+        Assert.Equal("Send Error!", Run.Get(Function() Panel.ToolStripStatusLabel.Text))
+        Assert.True(Run.Get(Function() send.Enabled AndAlso Panel.ButtonView.Enabled))
     End Sub
 
     <Fact>
@@ -288,6 +318,23 @@ Public Class DualPanelTests
         Assert.Equal(6 + RealCount, IO.File.ReadAllLines(file).Length)
         Run.Run(Sub() data.Button3.PerformClick())
         Run.Finish(opening)
+
+        ' A switch to the pulse view ends a run too, and gives back what the run locked.
+        Dim menu As ToolStripMenuItem = Run.Get(Function() Panel.ActionToolStripMenuItem)
+        Dim channel2 As Button = Find(Of Button)("ButtonPCWCH2")
+        Dim locked As Func(Of Boolean) = Function() Not (runButton.Enabled AndAlso dataButton.Enabled AndAlso menu.Enabled AndAlso channel2.Enabled)
+        running = Run.Start(Sub() runButton.PerformClick())
+        Run.Idle(700)
+        Run.Run(Sub() Panel.cobType.SelectedIndex = Panel.cobType.Items.IndexOf("PCURrent"))
+        Run.Finish(running)
+        Assert.False(Run.Get(locked))
+
+        ' So does a run that loses the instrument, whose timer stops.
+        Run.Run(Sub() Panel.cobType.SelectedIndex = Panel.cobType.Items.IndexOf("V AND I"))
+        Instrument.Dispose()
+        Assert.Contains("Connection Error!", Run.Run(Sub() runButton.PerformClick()))
+        Assert.False(Run.Get(locked))
+        Assert.False(Run.Get(Function() Panel.Timer4.Enabled))
     End Sub
 
     <Fact>
@@ -300,6 +347,13 @@ Public Class DualPanelTests
         Assert.Equal("OFF", Run.Get(Function() Panel.Label2.Text))
         Assert.Equal("0.000  V", Run.Get(Function() Panel.LabelSourceVolt2.Text))
         Assert.False(Run.Get(Function() Panel.ButtonOutput2.Enabled))
+
+        ' Disconnected, a tick of either channel's auto integration box is undone.
+        For Each name As String In {"CheckBox2", "CheckBox3"}
+            Dim box As CheckBox = Find(Of CheckBox)(name)
+            Run.Run(Sub() box.Checked = True)
+            Assert.False(Run.Get(Function() box.Checked))
+        Next
 
         Run.Start(Sub() Panel.ExitToolStripMenuItem.PerformClick())
         Run.Idle(2000)

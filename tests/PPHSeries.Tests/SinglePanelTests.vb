@@ -1,3 +1,5 @@
+Imports System.Drawing
+Imports System.Globalization
 Imports System.IO
 Imports PPH_Series.Module1
 Imports PPH_Series
@@ -23,6 +25,7 @@ Public Class SinglePanelTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        CultureInfo.DefaultThreadCurrentCulture = Nothing
         Run.Dispose()
         Instrument.Dispose()
         Directory.Delete(Folder, True)
@@ -34,6 +37,14 @@ Public Class SinglePanelTests
 
     Private Sub SelectType(ByVal type As String)
         Run.Run(Sub() Panel.cobType.SelectedIndex = Panel.cobType.Items.IndexOf(type))
+    End Sub
+
+    ''' <summary>
+    ''' Gives the program's thread, which sets no culture of its own, one whose decimal separator
+    ''' is a comma, as on a PC with such regional settings.
+    ''' </summary>
+    Private Sub UseCommaCulture()
+        CultureInfo.DefaultThreadCurrentCulture = New CultureInfo("de-DE")
     End Sub
 
     <Fact>
@@ -84,6 +95,15 @@ Public Class SinglePanelTests
         Assert.Equal("Front", Run.Get(Function() Panel.LabelRear.Text))
         Run.Run(Sub() Panel.ButtonRear.PerformClick())
         Assert.Equal("REAR", Instrument.Query("rout:term?"))
+
+        ' Under a comma culture, an auto-range reading of 0.00005 A is still shown in mA.
+        UseCommaCulture()
+        Run.Run(Sub()
+                    Panel.NumVolt.Value = 0.0005D
+                    Panel.ButtonOutput.PerformClick()
+                End Sub)
+        Run.Idle(1000)
+        Assert.Equal("0,0500mA", Run.Get(Function() Panel.LabelSourceCurr.Text))
     End Sub
 
     <Fact>
@@ -169,15 +189,18 @@ Public Class SinglePanelTests
 
     <Fact>
     Public Sub StepProgramIsSavedLoadedViewedSentAndStopped()
-        Connect()
+        ' Over the VISA session, on a PC whose decimal separator is a comma: the file and the
+        ' instrument still get dots.
+        Assert.Equal("", Run.Connect(Panel.ConnectToolStripMenuItem, "USB"))
+        UseCommaCulture()
         Dim file As String = Path.Combine(Folder, "program.csv")
         Run.Run(Sub()
                     Panel.ButtonProgram.PerformClick()
                     Panel.numStep.Value = 2
-                    Panel.NumericUpDown6.Value = 1
+                    Panel.NumericUpDown6.Value = 0.5D
                     Panel.ProDataGridView(1, 0).Value = "1"
                     Panel.ProDataGridView(2, 0).Value = "2"
-                    Panel.ProDataGridView(1, 1).Value = "0.5"
+                    Panel.ProDataGridView(1, 1).Value = "0,5"
                     Panel.ProDataGridView(2, 1).Value = "4"
                 End Sub)
         Assert.Equal(2, Run.Get(Function() Panel.ProDataGridView.Rows.Count - If(Panel.ProDataGridView.AllowUserToAddRows, 1, 0)))
@@ -185,16 +208,18 @@ Public Class SinglePanelTests
         Dim saving As Threading.ManualResetEvent = Run.Start(Sub() Panel.ButtonSaveAs.PerformClick())
         Run.ChooseFile(file)
         Run.Finish(saving)
-        Assert.Equal({"LimitCurrent(A):,1,", "Steps:,2,", "Step,Time(s),Voltage(v),,", "1,1,2,", "2,0.5,4,"}, IO.File.ReadAllLines(file))
+        Assert.Equal({"LimitCurrent(A):,0.5,", "Steps:,2,", "Step,Time(s),Voltage(v),,", "1,1,2,", "2,0.5,4,"}, IO.File.ReadAllLines(file))
 
         Run.Run(Sub()
                     Panel.ProDataGridView(2, 1).Value = "9"
                     Panel.numStep.Value = 5
+                    Panel.NumericUpDown6.Value = 1
                 End Sub)
         Dim loading As Threading.ManualResetEvent = Run.Start(Sub() Panel.ButtonLoad.PerformClick())
         Run.ChooseFile(file)
         Run.Finish(loading)
         Assert.Equal(2D, Run.Get(Function() Panel.numStep.Value))
+        Assert.Equal(0.5D, Run.Get(Function() Panel.NumericUpDown6.Value))
         Assert.Equal(4.0F, CSng(Run.Get(Function() Panel.ProDataGridView(2, 1).Value)))
 
         Run.Run(Sub() Panel.ButtonView.PerformClick())
@@ -210,6 +235,16 @@ Public Class SinglePanelTests
         Assert.Equal("Stop", Run.Get(Function() Panel.ToolStripStatusLabel.Text))
         Assert.Equal("OFF", Instrument.Query("trig:ext:enab?"))
         Assert.Equal("OFF", Instrument.Query("outp?"))
+
+        ' A Stop that can't reach the instrument says so.
+        Instrument.Dispose()
+        Assert.Equal("Connected Error!", Run.Run(Sub() Panel.ButtonStopprogram.PerformClick()))
+        ' A send whose reconnect is refused gives its buttons back.
+        Using other As New InstrumentProcess("PPH-1503D")
+            Assert.Equal("Connected Error!", Run.Run(Sub() Panel.ButtonSendprogram.PerformClick()))
+        End Using
+        Assert.Equal("Send Error!", Run.Get(Function() Panel.ToolStripStatusLabel.Text))
+        Assert.True(Run.Get(Function() Panel.ButtonSendprogram.Enabled AndAlso Panel.ButtonView.Enabled AndAlso Panel.ButtonSource.Enabled))
     End Sub
 
     <Fact>
@@ -284,6 +319,33 @@ Public Class SinglePanelTests
         Run.Finish(running)
         Assert.InRange(RealCount, 1, 100)
         Assert.True(ZoomOK)
+
+        ' So does a switch to the pulse view, which gives back the buttons the run locked.
+        running = Run.Start(Sub() Panel.ButRun.PerformClick())
+        Run.Idle(700)
+        SelectType("PCURrent")
+        Run.Finish(running)
+        Assert.True(Run.Get(Function() Panel.ButRun.Enabled AndAlso Panel.ButSetting.Enabled AndAlso Panel.ButData.Enabled AndAlso Panel.ActionToolStripMenuItem.Enabled))
+
+        ' The plot is in mA at any cycle time, so its axis title is the same at 2 s as at 100 ms.
+        Dim plots(1) As Bitmap
+        For index As Integer = 0 To 1
+            Dim plot As New Bitmap(650, 420)
+            RealCycleTime = {100.0F, 2000.0F}(index)
+            Run.Run(Sub()
+                        Using g As Graphics = Graphics.FromImage(plot)
+                            Panel.DrawRealTime(g)
+                        End Using
+                    End Sub)
+            plots(index) = plot
+        Next
+        Dim differing As Integer = 0
+        For x As Integer = 0 To 19
+            For y As Integer = 100 To 200
+                If plots(0).GetPixel(x, y) <> plots(1).GetPixel(x, y) Then differing += 1
+            Next
+        Next
+        Assert.Equal(0, differing)
     End Sub
 
     <Fact>
@@ -296,5 +358,9 @@ Public Class SinglePanelTests
         Assert.Equal("0.000  V", Run.Get(Function() Panel.LabelSourceVolt.Text))
         Assert.False(Run.Get(Function() Panel.ButtonOutput.Enabled))
         Assert.False(Run.Get(Function() Panel.NumVolt.Enabled))
+
+        ' Disconnected, a tick of the auto integration box is undone.
+        Run.Run(Sub() Panel.CheckBox2.Checked = True)
+        Assert.False(Run.Get(Function() Panel.CheckBox2.Checked))
     End Sub
 End Class

@@ -4,7 +4,7 @@ Imports PPH_Series.Module1
 
 ''' <summary>
 ''' Faults that gave wrong results in a job: GPIB polling, the PPH-1510D rear voltage limit, the
-''' dual panel's real-time plot and a refused LAN connect.
+''' dual panel's real-time plot, refused connects and a long reply over LAN.
 ''' </summary>
 Public Class SlipTests
     Implements IDisposable
@@ -31,15 +31,38 @@ Public Class SlipTests
     End Sub
 
     <Fact>
-    Public Sub ARefusedLanConnectLeavesTheLinkUsable()
+    Public Sub ARefusedConnectClosesItsLinkAndLanReadsLongRepliesWhole()
         Run.Pick("PPH-1503D")
         Dim panel As PPH1503DForm = Run.WaitFor(Of PPH1503DForm)()
         Using instrument As New InstrumentProcess("PPH1503")
             Assert.Equal("Connection Failed !", Run.Connect(panel.ConnectToolStripMenuItem, "LAN"))
+            For Each link As String In {"USB", "GPIB"}
+                Assert.Equal("Connection Failed !", Run.Connect(panel.ConnectToolStripMenuItem, link))
+                Assert.False(CBool(PPH.IsOpen))
+            Next
         End Using
         Using instrument As New InstrumentProcess("PPH-1503D")
+            instrument.Query("sour1:volt 3")
+            instrument.Query("sour1:curr 0.2")
             Assert.Equal("", Run.Connect(panel.ConnectToolStripMenuItem, "LAN"))
             Assert.Equal("Connect Successful !", Run.Get(Function() panel.ToolStripStatusLabel.Text))
+
+            ' The 5000 pulse values come in several TCP segments, and all of them are read.
+            Run.Run(Sub() panel.cobType.SelectedIndex = panel.cobType.Items.IndexOf("PCURrent"))
+            Assert.Equal("", Run.Run(Sub() panel.ButtonDataload.PerformClick()))
+            Dim samples As Single() = Run.Field(Of Single())(panel, "PD")
+            Assert.Equal(0.2F, samples(3999))
+            Assert.Equal(0F, samples(4000))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ARefusedSinglePanelUsbConnectClosesItsSession()
+        Using instrument As New InstrumentProcess("PPH-1503D")
+            Run.Pick("PPH-1503")
+            Dim panel As PPH1503Form = Run.WaitFor(Of PPH1503Form)()
+            Assert.Equal("Connection Failed !", Run.Connect(panel.ConnectToolStripMenuItem, "USB"))
+            Assert.False(CBool(PPH.IsOpen))
         End Using
     End Sub
 

@@ -8,6 +8,14 @@ Public Class StartTests
     <Fact>
     Public Sub ConfirmWithSingleModelOpensTheSingleChannelPanel()
         Using run As New ProgramRun()
+            ' A typed name that is not in the list leaves the dialog open and the window usable.
+            Dim selectForm As PPHSelectForm = run.WaitFor(Of PPHSelectForm)()
+            run.Run(Sub()
+                        selectForm.ComboBox1.Text = "PPH1503"
+                        selectForm.ConfirmButton.PerformClick()
+                    End Sub)
+            Assert.True(run.Get(Function() selectForm.Visible AndAlso run.Main.MenuStrip.Visible))
+
             run.Pick("PPH-1503")
             Dim panel As PPH1503Form = run.WaitFor(Of PPH1503Form)()
             Assert.Equal("PPH1503", run.Get(Function() run.Main.Text))

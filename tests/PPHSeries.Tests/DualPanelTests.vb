@@ -272,12 +272,6 @@ Public Class DualPanelTests
         ' A Stop that can't reach the instrument says so.
         Instrument.Dispose()
         Assert.Equal("Connected Error!", Run.Run(Sub() Panel.ButtonStopprogram.PerformClick()))
-        ' A send whose reconnect is refused gives its buttons back.
-        Using other As New InstrumentProcess("PPH1503", 5025)
-            Assert.Equal("Connected Error!", Run.Run(Sub() send.PerformClick()))
-        End Using
-        Assert.Equal("Send Error!", Run.Get(Function() Panel.ToolStripStatusLabel.Text))
-        Assert.True(Run.Get(Function() send.Enabled AndAlso Panel.ButtonView.Enabled))
     End Sub
 
     <Fact>

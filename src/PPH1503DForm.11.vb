@@ -426,18 +426,14 @@ Partial Public Class PPH1503DForm
             End If
             MessageBox.Show("Read End!")
         Catch ex As Exception
+            ' Stop's handler gives back the buttons; the failed run keeps no data and no timer.
+            ButStop_Click(ButStop, EventArgs.Empty)
             ZoomOK = False
             RealtimeStart = False
             Timer4.Enabled = False
             ButRun.Enabled = True
             ButSetting.Enabled = True
-            ButData.Enabled = True
             ActionToolStripMenuItem.Enabled = True
-            ' The channel buttons return as after a run: the captured channel's is locked.
-            ButtonPCWCH1.FlatStyle = If(PictureBox1DataControl = 1, FlatStyle.Flat, FlatStyle.Standard)
-            ButtonPCWCH2.FlatStyle = If(PictureBox1DataControl = 1, FlatStyle.Standard, FlatStyle.Flat)
-            ButtonPCWCH1.Enabled = PictureBox1DataControl <> 1
-            ButtonPCWCH2.Enabled = PictureBox1DataControl = 1
             MessageBox.Show("Connection Error!")
         End Try
     End Sub

@@ -44,9 +44,7 @@ Public Class PPHCOM
 
     Public Function Connect() As Boolean
 
-        Dim Strbuf As String = ""
-        Dim str As String = ""
-        Dim ReN As Integer = 0
+        Dim RetryCount As Integer = 0
         Dim Res As String
         Dim bReDo As Boolean = False
 
@@ -79,11 +77,11 @@ Public Class PPHCOM
                     Res = GetIDN()
                     Delay(100)
                 Catch ex As Exception
-                    ReN += 1
+                    RetryCount += 1
                     ' Only UnauthorizedAccessException is retried, with no pause, for up to 11
                     ' attempts in all. An IOException ends the loop with an empty reply, so
                     ' Connect returns False.
-                    If (ex.GetType.Name = "UnauthorizedAccessException" And ReN <= 10) Then
+                    If (ex.GetType.Name = "UnauthorizedAccessException" And RetryCount <= 10) Then
                         bReDo = True
                     ElseIf ex.GetType.Name = "IOException" Then
                     Else
@@ -235,7 +233,6 @@ Public Class PPHCOM
     Public Function Send_Query(ByVal Command As String, ByRef inString As String, Optional ByVal Delay_mS As Long = 50, Optional ByVal EOFChar As Char = Chr(13), Optional ByVal TimeOut_S As Int32 = 1) As Boolean
         Disconnect()
 
-        Dim len As Int64
         Dim CurrTime As Int64
         Dim bConnected As Boolean = False
         Dim Res As String
@@ -276,7 +273,6 @@ Public Class PPHCOM
                 Loop
 
                 Res += mySerial.ReadExisting()
-                len = Res.Length
 
                 bConnected = True
 
@@ -306,8 +302,7 @@ Public Class PPHCOM
         Dim Str As String = ""
         If Not bnisOpen Then Throw New Exception("Serialport Closed")
 
-        Dim bContinue As Boolean
-        bContinue = SendQuery("*IDN?", Str)
+        SendQuery("*IDN?", Str)
         Return Str
 
     End Function

@@ -66,13 +66,12 @@ Public Class PPHGPIB
     End Property
 
     Public Function Connect() As Boolean
-        Dim OpenRetryCount As Integer = 0
-        Dim ExceptionName As String, ValueRead As String = "", readString As String
-        Dim inNum As Integer = 0
+        Dim ExceptionName As String
+        Dim RetryCount As Integer = 0
         Dim fRetry As Boolean = False
         Dim IDN As String = ""
-        Dim streee As String = ""
-        streee = PPHSeriesForm.Get_model_name
+        Dim strModelName As String = ""
+        strModelName = PPHSeriesForm.Get_model_name
 
         Do
             'Try to open the GPIB session. An Exception will be thrown if the device is not available
@@ -83,8 +82,8 @@ Public Class PPHGPIB
                     ' non-numeric name is reported in a message box and bnisOpen stays False.
                     mbSession = New NationalInstruments.NI4882.Device(0, CByte(strPortName))
                     bnisOpen = True
-                Catch ee1 As InvalidCastException
-                    MsgBox(ee1.ToString)
+                Catch ex As InvalidCastException
+                    MsgBox(ex.ToString)
                 Catch ex As System.Reflection.TargetInvocationException
 
                 Catch ex As Exception
@@ -98,10 +97,10 @@ Public Class PPHGPIB
                 Me.Delay(100)
             Catch ex As Exception
                 'Determine callers exception
-                inNum = inNum + 1
+                RetryCount = RetryCount + 1
                 ExceptionName = ex.GetType.Name
                 'This exception happens if the port has already been opened (by this or some other program)
-                If ExceptionName = "UnauthorizedAccessException" And inNum <= 1% Then
+                If ExceptionName = "UnauthorizedAccessException" And RetryCount <= 1% Then
                     fRetry = True
                 ElseIf ExceptionName = "IOException" Then
                 Else
@@ -113,7 +112,7 @@ Public Class PPHGPIB
         Loop While fRetry
         ' The reply must contain the model name between commas, compared without case;
         ' ",PPH-1503," does not match "...,PPH-1503D,..." because the trailing comma is required.
-        If InStr(IDN, "," + streee + ",", CompareMethod.Text) Then
+        If InStr(IDN, "," + strModelName + ",", CompareMethod.Text) Then
             Return True
         Else
             If bnisOpen = True Then mbSession.Dispose() : bnisOpen = False
@@ -164,7 +163,7 @@ Public Class PPHGPIB
     ''' <summary>
     ''' Returns False on any write failure; timeouts are not added to ErrMessage.
     ''' </summary>
-    Public Function SendCMD(ByVal CommandString As String, Optional ByVal Suffix As String = vbCrLf) As Boolean
+    Public Function SendCMD(ByVal CommandString As String, Optional ByVal Suffix As String = DefaultSuffix) As Boolean
 
         Try
             mbSession.Write(CommandString + Suffix)
@@ -243,18 +242,15 @@ Public Class PPHGPIB
     End Function
     Public Function Send_Query(ByVal Command As String, ByRef inString As String, Optional ByVal Delay_mS As Long = 10, Optional ByVal EOFChar As Char = vbCr, Optional ByVal TimeOut_S As Integer = 1) As Boolean
 
-        Dim Done As Boolean = False, ValueRead As String = "", OldTime As Long
-        Dim isConnected As Boolean = False
+        Dim Done As Boolean = False, ValueRead As String = ""
 
         Try
             ' The wait before reading is 7000 ms per unit of TimeOut_S, so the default of 1 waits
             ' about 7 seconds.
             TimeOut_S = TimeOut_S * 7000
-            OldTime = timeGetTime()
             mbSession.Write(Command + DefaultSuffix)
             Me.Delay(TimeOut_S)
             ValueRead = mbSession.ReadString(102400)
-            TimeOut_S = 1
             If Len(ValueRead) > 0 Then
                 Done = True
             Else
@@ -275,8 +271,7 @@ Public Class PPHGPIB
     ''' </summary>
     Public Function SendQuery(ByVal Command As String, ByRef inString As String, Optional ByVal Delay_mS As Long = 10, Optional ByVal EOFChar As Char = vbCr, Optional ByVal TimeOut_S As Integer = 1) As Boolean
 
-        Dim Done As Boolean = False, ValueRead As String = "", OldTime As Long
-        Dim isConnected As Boolean = False
+        Dim Done As Boolean = False, ValueRead As String = ""
         SendState = True
         Try
             mbSession.Write(Command + DefaultSuffix)
@@ -307,7 +302,7 @@ Public Class PPHGPIB
         ' This timeout stays on the session for every later read, not only this query.
         mbSession.IOTimeout = NationalInstruments.NI4882.TimeoutValue.T100ms
         'Send query, parameters as explained in function definition
-        Dim result As Boolean = Me.SendQuery("*IDN?", valueRead)
+        Me.SendQuery("*IDN?", valueRead)
         Return valueRead
     End Function
 End Class

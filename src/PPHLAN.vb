@@ -76,13 +76,12 @@ Public Class PPHLAN
     'Open session through the LAN socket
     Public Function Connect() As Boolean
 
-        Dim OpenRetryCount As Integer = 0
         Dim IDN As String = ""
         Dim ExceptionName As String
-        Dim inNum As Integer = 0
+        Dim RetryCount As Integer = 0
         Dim fRetry As Boolean = False
-        Dim streee As String = ""
-        streee = PPHSeriesForm.Get_model_name
+        Dim strModelName As String = ""
+        strModelName = PPHSeriesForm.Get_model_name
         Do
             'Try to open the socket. An Exception will be thrown if the instrument is not available
             fRetry = False
@@ -101,10 +100,10 @@ Public Class PPHLAN
                 IDN = Me.GetIDN()
             Catch ex As Exception
                 'Determine callers exception
-                inNum = inNum + 1
+                RetryCount = RetryCount + 1
                 ExceptionName = ex.GetType.Name
                 'This exception happens if the port has already been opened (by this or some other program)
-                If ExceptionName = "UnauthorizedAccessException" And inNum <= 10% Then
+                If ExceptionName = "UnauthorizedAccessException" And RetryCount <= 10% Then
                     fRetry = True
                 ElseIf ExceptionName = "IOException" Then
                 Else
@@ -115,7 +114,7 @@ Public Class PPHLAN
         Loop While fRetry
 
         ' Same ID check as the GPIB link: the model name must sit between commas in the reply.
-        If InStr(IDN, "," + streee + ",", CompareMethod.Text) Then
+        If InStr(IDN, "," + strModelName + ",", CompareMethod.Text) Then
             Return True
         Else
             If IpisOpen = True Then Sclient.Close() : IpisOpen = False
@@ -161,27 +160,24 @@ Public Class PPHLAN
         End Try
     End Function
     Public Function SendQuery(ByVal Command As String, ByRef inString As String, Optional ByVal Delay_mS As Long = 100, Optional ByVal EOFChar As Char = vbCr, Optional ByVal TimeOut_S As Integer = 1) As Boolean
-        Dim isConnected As Boolean = False, nuqs As Integer                                    'Flag to indicate successful query
+        Dim isConnected As Boolean = False, ReceivedCount As Integer                                    'Flag to indicate successful query
         Dim valueRead As String = ""                             'String that stores the retrieved data
         Dim recvBuFF(102400) As Byte
-        Dim iRecvCount As Integer = 0
-        Dim Tmp As String
-        Dim start As Integer
-        Dim buffer As Array
-        Dim I As UInt16
+        Dim SegmentLength As Integer
         Try
 
             If SendCMD(Command) = True Then
 
                 ' A reply can arrive in several segments, so receiving goes on until its line
-                ' feed. nuqs - 1 drops that last byte, so a 30-byte reply keeps 29 characters; a
-                ' zero-byte receive gives a length of -1, which Mid rejects with an exception.
+                ' feed. ReceivedCount - 1 drops that last byte, so a 30-byte reply keeps 29
+                ' characters; a zero-byte receive gives a length of -1, which Mid rejects with an
+                ' exception.
                 Do
-                    start = Sclient.Receive(recvBuFF, nuqs, recvBuFF.Length - nuqs, SocketFlags.None)
-                    nuqs = nuqs + start
-                Loop Until start = 0 OrElse recvBuFF(nuqs - 1) = 10
+                    SegmentLength = Sclient.Receive(recvBuFF, ReceivedCount, recvBuFF.Length - ReceivedCount, SocketFlags.None)
+                    ReceivedCount = ReceivedCount + SegmentLength
+                Loop Until SegmentLength = 0 OrElse recvBuFF(ReceivedCount - 1) = 10
                 valueRead = System.Text.Encoding.ASCII.GetString(recvBuFF)
-                valueRead = Mid(Trim(valueRead), 1, nuqs - 1)
+                valueRead = Mid(Trim(valueRead), 1, ReceivedCount - 1)
                 isConnected = True
             Else
                 isConnected = False
@@ -202,13 +198,13 @@ Public Class PPHLAN
         Dim isConnected As Boolean = False
         Dim valueRead As String = ""
         Dim recvBuFF(102400) As Byte
-        Dim nuqs As Integer
+        Dim SegmentLength As Integer
         Try
             If SendCMD(Command) = True Then
                 Do
-                    nuqs = Sclient.Receive(recvBuFF)
-                    valueRead = valueRead + System.Text.Encoding.ASCII.GetString(recvBuFF, 0, nuqs)
-                Loop Until nuqs = 0 Or InStr(valueRead, EOFChar) > 0
+                    SegmentLength = Sclient.Receive(recvBuFF)
+                    valueRead = valueRead + System.Text.Encoding.ASCII.GetString(recvBuFF, 0, SegmentLength)
+                Loop Until SegmentLength = 0 Or InStr(valueRead, EOFChar) > 0
                 valueRead = Replace(valueRead, EOFChar, "")
                 isConnected = True
             End If
@@ -228,7 +224,7 @@ Public Class PPHLAN
         If IpisOpen = False Then
             Throw New Exception("Serialport Closed")
         End If
-        Dim result As Boolean = Me.SendQuery("*IDN?", valueRead)
+        Me.SendQuery("*IDN?", valueRead)
         Return valueRead
     End Function
 

@@ -65,7 +65,6 @@ Public Class PPHSeriesForm
             PPH_model_name_Flag = 1
         Else
 
-            model_name_strTemp = model_name_strTemp
             PPH_model_name_Flag = 1
 
         End If

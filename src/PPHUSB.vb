@@ -51,7 +51,6 @@ Public Class PPHUSB
     ''' disposed, IsOpen turns False and False is returned.
     ''' </summary>
     Public Function Connect() As Boolean
-        Dim strGarbageString As String = ""
         Dim strIDN As String = ""
         Dim intOutCount As Integer = 0
         Dim strModelName As String
@@ -216,12 +215,9 @@ Public Class PPHUSB
 
         Dim Flag As Boolean = False
         Dim str As String = ""
-        Dim RetryReadCOM As Boolean = False
-        Dim Counter As Integer
 
 
         str = ""
-        Counter = 0
 
         Try
             mbSession.Timeout = Module1.TimeOutS
@@ -251,7 +247,6 @@ Public Class PPHUSB
 
     Public Function Send_Query(ByVal Command As String, ByRef inString As String, Optional ByVal Delay_mS As Long = 50, Optional ByVal EOFChar As Char = Chr(13), Optional ByVal TimeOut_S As Integer = 1) As Boolean
 
-        Dim outCount As Integer
         Dim serial1 As System.IO.Ports.SerialPort
 
         ' The VISA session is released first so this SerialPort can open the same port.
@@ -303,8 +298,6 @@ Public Class PPHUSB
 
                 str = str + serial1.ReadExisting()
 
-                outCount = str.Length
-
 
                 Send_Query = True
                 serial1.Close()
@@ -331,7 +324,7 @@ Public Class PPHUSB
         If bnisOpen = False Then
             Throw New Exception("Serialport Closed")
         End If
-        Dim flg As Boolean = SendQuery("*IDN?", str, 50, Chr(13), 1)
+        SendQuery("*IDN?", str, 50, Chr(13), 1)
 
         Return str
 

@@ -145,40 +145,40 @@ Partial Public Class PPH1503DForm
     End Sub
 #End Region
 #Region "set plc"
-    Private Sub NumericUpDown7_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumintRate.ValueChanged
+    Private Sub NumintRate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumintRate.ValueChanged
         SendPLC(1)
     End Sub
-    Private Sub NumericUpDown72_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumintRate2.ValueChanged
+    Private Sub NumintRate2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumintRate2.ValueChanged
         SendPLC(2)
     End Sub
-    Private Sub ComboBox7_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobLimMode.SelectedIndexChanged
+    Private Sub cobLimMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobLimMode.SelectedIndexChanged
         Sendlimmode(1)
     End Sub
-    Private Sub ComboBox72_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobLimMode2.SelectedIndexChanged
+    Private Sub cobLimMode2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobLimMode2.SelectedIndexChanged
         Sendlimmode(2)
     End Sub
-    Private Sub ComboBox1_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobPowOnSetup.SelectedIndexChanged
+    Private Sub cobPowOnSetup_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobPowOnSetup.SelectedIndexChanged
         Sendpos()
     End Sub
-    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRelaycon.SelectedIndexChanged
+    Private Sub cobRelaycon_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRelaycon.SelectedIndexChanged
         Sendrel(1)
     End Sub
-    Private Sub ComboBox42_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRelaycon2.SelectedIndexChanged
+    Private Sub cobRelaycon2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRelaycon2.SelectedIndexChanged
         Sendrel(2)
     End Sub
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxOVP.CheckedChanged
+    Private Sub CheckBoxOVP_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxOVP.CheckedChanged
         SendovpOK(1)
     End Sub
-    Private Sub CheckBox12_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxOVP2.CheckedChanged
+    Private Sub CheckBoxOVP2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxOVP2.CheckedChanged
         SendovpOK(2)
     End Sub
-    Private Sub NumericUpDown9_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numOVP.ValueChanged
+    Private Sub numOVP_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numOVP.ValueChanged
         Sendovp(1)
     End Sub
-    Private Sub NumericUpDown92_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numOVP2.ValueChanged
+    Private Sub numOVP2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numOVP2.ValueChanged
         Sendovp(2)
     End Sub
-    Private Sub ComboBox5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRecallSetup.SelectedIndexChanged
+    Private Sub cobRecallSetup_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRecallSetup.SelectedIndexChanged
         Sendrcl(1)
     End Sub
     Private Sub ComboBox52_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -188,7 +188,7 @@ Partial Public Class PPH1503DForm
 #End Region
 #Region "pic"
 
-    Private Sub ComboBox6_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobTimediv.SelectedIndexChanged
+    Private Sub cobTimediv_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobTimediv.SelectedIndexChanged
         ' False compares as 0 with these Integer flags, so timers are paused only when both flags
         ' are zero.
         If TimeCurrDVM_Timer = False And TimeCurrDVM_Timer2 = False Then
@@ -376,7 +376,7 @@ Partial Public Class PPH1503DForm
         End If
 
     End Sub
-    Private Sub ComboBox9_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobCurrdiv.SelectedIndexChanged
+    Private Sub cobCurrdiv_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobCurrdiv.SelectedIndexChanged
         If TimeCurrDVM_Timer = False And TimeCurrDVM_Timer2 = False Then
             AllTimerClose()
         End If
@@ -408,7 +408,7 @@ Partial Public Class PPH1503DForm
     End Sub
 #End Region
 #Region "Revive"
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReload.Click
+    Private Sub ButtonReload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReload.Click
         Dim VoltageDVM As String = ""
         Dim OneData As String = ""
         Application.DoEvents()

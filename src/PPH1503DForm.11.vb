@@ -2,7 +2,7 @@ Partial Public Class PPH1503DForm
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub Button112_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReload2.Click
+    Private Sub ButtonReload2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReload2.Click
         Dim r As String
         Dim rr As String
         r = ""
@@ -24,13 +24,13 @@ Partial Public Class PPH1503DForm
         End Try
     End Sub
 
-    Private Sub NumericUpDown10_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseAver.ValueChanged
+    Private Sub NumPulseAver_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseAver.ValueChanged
         If IsSendOK = True Then
             SendAverRead(1)
         End If
     End Sub
 
-    Private Sub NumericUpDown102_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseAver2.ValueChanged
+    Private Sub NumPulseAver2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseAver2.ValueChanged
         If IsSendOK = True Then
             SendAverRead(2)
         End If

@@ -149,7 +149,7 @@ Partial Public Class PPH1503DForm
 
 #End Region
 
-    Private Sub ButSaveReal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSetting.Click
+    Private Sub ButSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSetting.Click
         PPH1503DSettingForm.ShowDialog(Me)
     End Sub
 
@@ -207,11 +207,11 @@ Partial Public Class PPH1503DForm
 
     End Sub
 
-    Private Sub ButLoadReal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButData.Click
+    Private Sub ButData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButData.Click
         PPH1503DDataForm.ShowDialog(Me)
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ToolStripStatusLabel.Text = "Reading........."
         ' PictureBox1DataControl is 1 or 2 and is inserted as the channel number in the command,
         ' so these settings go to the displayed channel.
@@ -399,7 +399,7 @@ Partial Public Class PPH1503DForm
     Private Sub NumVIAver_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumVIAver.ValueChanged
         If IsSendOK = True Then SendAverVIDVMRead(1)
     End Sub
-    Private Sub NumVIAver_Value2Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumVIAver2.ValueChanged
+    Private Sub NumVIAver2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumVIAver2.ValueChanged
         If IsSendOK = True Then SendAverVIDVMRead(2)
     End Sub
     Public Sub SendAverVIDVMRead(ByVal CH As Integer)

@@ -33,7 +33,7 @@ Partial Public Class PPH1503DForm
         End If
     End Sub
 
-    Private Sub ExitToolsStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click, ToolStripButton1.Click
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click, ToolStripButton1.Click
         PPHSeriesForm.Close()
     End Sub
 
@@ -63,7 +63,7 @@ Partial Public Class PPH1503DForm
         Next
     End Sub
 
-    Private Sub MDIForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub PPH1503DForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Cleanup runs only when IsSendOK is set. The timers are stopped before disconnecting so
         ' none can tick while the link is closing. Any exception is swallowed so the form still
         ' closes.
@@ -83,7 +83,7 @@ Partial Public Class PPH1503DForm
         End If
     End Sub
 
-    Private Sub MDImain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub PPH1503DForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         CH1_Voltage = 9.2
 

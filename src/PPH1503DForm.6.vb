@@ -122,7 +122,7 @@ Partial Public Class PPH1503DForm
 
     End Sub
 
-    Private Sub ToolsMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click, ConnectToolStripMenuItem.Click
+    Private Sub ConnectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click, ConnectToolStripMenuItem.Click
         Dim p As New PPH1503DConnectForm()
         p.ShowDialog(Me)
         ' Nothing is refreshed unless the connect dialog left IsSendOK set.
@@ -277,7 +277,7 @@ Partial Public Class PPH1503DForm
 
     End Sub
     ''' <summary>
-    ''' Setting numStep.Value raises NumericUpDown8_ValueChanged, which adds grid rows while ch is
+    ''' Setting numStep.Value raises numStep_ValueChanged, which adds grid rows while ch is
     ''' True. The rows must exist before the loop indexes them, so this assignment comes first.
     ''' </summary>
     Private Sub WritetoDataGrid(ByVal Nstep As Integer)
@@ -344,7 +344,7 @@ Partial Public Class PPH1503DForm
             If IsNumeric(ProDataGridView.CurrentCell.Value) Then
                 T = ProDataGridView.CurrentCell.Value
                 ' Both bounds are inclusive, so each step lasts from 0.001 s to 3600 s.
-                ' Button7_Click relies on this to keep the total time above zero.
+                ' ButtonView_Click relies on this to keep the total time above zero.
                 If ((T >= 0.001) And (T <= 3600)) Then
                     DataAll(0, lastStep) = T
                 Else
@@ -501,7 +501,7 @@ Partial Public Class PPH1503DForm
     End Sub
 
 
-    Private Sub NumericUpDown8_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numStep.ValueChanged
+    Private Sub numStep_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numStep.ValueChanged
 
         Dim thisStepAAA As Integer
 
@@ -530,7 +530,7 @@ Partial Public Class PPH1503DForm
 
     End Sub
 
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonView.Click
+    Private Sub ButtonView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonView.Click
         ' This is to analyze the Data before passing them to the PIC18F device
 
         Dim thisStepAAA As Integer, value_V_MAX As Single, value_I_MAX As Single

@@ -3,7 +3,7 @@ Partial Public Class PPH1503DForm
 
 #Region "PPH Program"
 
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSendprogram.Click
+    Private Sub ButtonSendprogram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSendprogram.Click
 
         Dim ReadData As String = ""
         Dim i, j As Integer
@@ -90,7 +90,7 @@ Partial Public Class PPH1503DForm
 
 
     End Sub
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStopprogram.Click
+    Private Sub ButtonStopprogram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStopprogram.Click
 
         Try
             ' The external trigger is disabled before the output is switched off, so no further
@@ -110,7 +110,7 @@ Partial Public Class PPH1503DForm
 
 
     End Sub     '停止步驟
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonLoad.Click
+    Private Sub ButtonLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonLoad.Click
         Dim OpenFileDialog1 = New OpenFileDialog()
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments  '開啟檔案視窗
         OpenFileDialog1.Filter = "Curve File (*.CSV)|*.CSV"
@@ -122,7 +122,7 @@ Partial Public Class PPH1503DForm
             ReadFile(ReadFileName)
         End If
     End Sub
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSaveAs.Click
+    Private Sub ButtonSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSaveAs.Click
         Dim SaveFileName As String
         Dim SPath As String
         Dim SaveFileDialog1 = New SaveFileDialog
@@ -145,7 +145,7 @@ Partial Public Class PPH1503DForm
             MsgBox("The Data is saved to " & SaveFileName & Chr(34) & ".")
         End If
     End Sub
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSource.Click
+    Private Sub ButtonSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSource.Click
 
         Panel1.SendToBack()
 
@@ -176,7 +176,7 @@ Partial Public Class PPH1503DForm
             Label2.ForeColor = Color.Cyan
         End If
     End Sub
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonProgram.Click
+    Private Sub ButtonProgram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonProgram.Click
 
         TimerOK = False
         Panel1.BringToFront()
@@ -216,7 +216,7 @@ Partial Public Class PPH1503DForm
             End If
         End If
     End Sub
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOutput.Click
+    Private Sub ButtonOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOutput.Click
         If IsSendOK = True Then ' 檢查是否有正常傳送SCPI訊號
 
             If Label12.Text = "OFF" Then
@@ -249,7 +249,7 @@ Partial Public Class PPH1503DForm
             End If
         End If
     End Sub
-    Private Sub Button32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOutput2.Click
+    Private Sub ButtonOutput2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOutput2.Click
         If IsSendOK = True Then ' 檢查是否有正常傳送SCPI訊號
             If Label2.Text = "OFF" Then
 
@@ -306,7 +306,7 @@ Partial Public Class PPH1503DForm
 
     End Sub
 
-    Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumVolt.ValueChanged
+    Private Sub NumVolt_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumVolt.ValueChanged
 
         NumVolt.Maximum = 15.2
         If cobRang.Text = "5A(5A or 10A)" Then
@@ -351,7 +351,7 @@ Partial Public Class PPH1503DForm
         End If
 
     End Sub
-    Private Sub NumericUpDown2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumCurr.ValueChanged
+    Private Sub NumCurr_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumCurr.ValueChanged
 
         If cobRang.Text = "5A(5A or 10A)" Then
 
@@ -391,7 +391,7 @@ Partial Public Class PPH1503DForm
 
         End If
     End Sub
-    Private Sub NumericUpDown1_ValueChanged_0(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumVolt2.ValueChanged
+    Private Sub NumVolt2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumVolt2.ValueChanged
 
         ' CH2 voltage is capped at 12.2 whenever the CH2 current is at or below CH2_Current.
         If NumCurr2.Value <= CH2_Current And NumVolt2.Value > 12.2 Then
@@ -402,7 +402,7 @@ Partial Public Class PPH1503DForm
         End If
     End Sub
 
-    Private Sub NumericUpDown2_ValueChanged_0(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumCurr2.ValueChanged
+    Private Sub NumCurr2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumCurr2.ValueChanged
 
 
         ' The range text is built from CH2_Current_TEXT, so it must match the combo item text
@@ -427,7 +427,7 @@ Partial Public Class PPH1503DForm
         End If
     End Sub
 
-    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobType.SelectedIndexChanged
+    Private Sub cobType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobType.SelectedIndexChanged
 
 
         Dim BufRead As String = ""

@@ -6,7 +6,7 @@ Partial Public Class PPH1503DForm
     ''' Reconfigures channel 2 when its measuring mode changes. Polling timers are stopped first and
     ''' restarted only by the branch for the new mode.
     ''' </summary>
-    Private Sub ComboBox3_0_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobType2.SelectedIndexChanged
+    Private Sub cobType2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobType2.SelectedIndexChanged
         Dim Rtn As String = ""
         Dim SendOK As Boolean = IsSendOK
 
@@ -238,7 +238,7 @@ Partial Public Class PPH1503DForm
     ''' Valuemaxmin records the unit NumCurr is shown in: 1 means amps and 0 means milliamps. Every
     ''' branch converts the displayed value to the new unit before the range is sent.
     ''' </summary>
-    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRang.SelectedIndexChanged
+    Private Sub cobRang_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRang.SelectedIndexChanged
 
 
         If IsSendOK Then
@@ -332,7 +332,7 @@ Partial Public Class PPH1503DForm
 
     End Sub
 
-    Private Sub ComboBox22_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRang2.SelectedIndexChanged
+    Private Sub cobRang2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRang2.SelectedIndexChanged
 
 
         If IsSendOK Then
@@ -368,7 +368,7 @@ Partial Public Class PPH1503DForm
     End Sub
 
 
-    Private Sub ComboBox8_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobPulseMode.SelectedIndexChanged
+    Private Sub cobPulseMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobPulseMode.SelectedIndexChanged
 
 
         If IsSendOK Then
@@ -392,7 +392,7 @@ Partial Public Class PPH1503DForm
 
     End Sub
 
-    Private Sub ComboBox82_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobPulseMode2.SelectedIndexChanged
+    Private Sub cobPulseMode2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobPulseMode2.SelectedIndexChanged
 
 
         If IsSendOK Then
@@ -416,7 +416,7 @@ Partial Public Class PPH1503DForm
     ''' For example, 1250 becomes 1233, 1280 becomes 1266 and 1210 becomes 1200. Endings of exactly
     ''' 00, 33 or 66 are left unchanged.
     ''' </summary>
-    Private Sub NumericUpDown4_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseintTime.ValueChanged
+    Private Sub NumPulseintTime_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseintTime.ValueChanged
 
         Dim s As String = ""
         Dim HEX As Integer
@@ -458,7 +458,7 @@ Partial Public Class PPH1503DForm
 
     End Sub
 
-    Private Sub NumericUpDown42_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseintTime2.ValueChanged
+    Private Sub NumPulseintTime2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseintTime2.ValueChanged
 
         Dim s As String = ""
         Dim HEX As Integer
@@ -490,7 +490,7 @@ Partial Public Class PPH1503DForm
 
     End Sub
 
-    Private Sub NumericUpDown3_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseDelay.ValueChanged
+    Private Sub NumPulseDelay_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseDelay.ValueChanged
 
         If IsSendOK Then
             If cobType.Text = "LINTegration" Then
@@ -506,7 +506,7 @@ Partial Public Class PPH1503DForm
 
     End Sub
 
-    Private Sub NumericUpDown32_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseDelay2.ValueChanged
+    Private Sub NumPulseDelay2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseDelay2.ValueChanged
 
         If IsSendOK Then
             If cobType2.Text = "LINTegration" Then
@@ -521,7 +521,7 @@ Partial Public Class PPH1503DForm
 
     End Sub
 
-    Private Sub NumericUpDown5_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseLevel.ValueChanged
+    Private Sub NumPulseLevel_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseLevel.ValueChanged
 
         If IsSendOK Then
             If cobType.Text = "LINTegration" Then
@@ -533,7 +533,7 @@ Partial Public Class PPH1503DForm
 
     End Sub
 
-    Private Sub NumericUpDown52_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseLevel2.ValueChanged
+    Private Sub NumPulseLevel2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseLevel2.ValueChanged
 
         If IsSendOK Then
             If cobType2.Text = "LINTegration" Then

@@ -60,7 +60,7 @@ Partial Public Class PPH1503DForm
         End If
     End Sub
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDataload.Click
+    Private Sub ButtonDataload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDataload.Click
         Dim TempVal As String = ""
         Dim TempVal2 As String = ""
         NumVC = 72
@@ -169,7 +169,7 @@ Partial Public Class PPH1503DForm
         End If
     End Sub
 
-    Private Sub Timer5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DVM_Timer.Tick
+    Private Sub DVM_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DVM_Timer.Tick
         If SendState = False Then
             Try
                 TimerOK = True
@@ -204,7 +204,7 @@ Partial Public Class PPH1503DForm
         End If
     End Sub
 
-    Private Sub Timer52_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DVM_Timer2.Tick
+    Private Sub DVM_Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DVM_Timer2.Tick
         If SendState = False Then
             Try
                 TimerOK = True

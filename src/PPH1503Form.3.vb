@@ -70,7 +70,7 @@ Partial Public Class PPH1503Form
         MYpen.DashStyle = Drawing2D.DashStyle.Solid
     End Sub
 
-    Private Sub ToolsMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click, ConnectToolStripMenuItem.Click
+    Private Sub ConnectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click, ConnectToolStripMenuItem.Click
 
         Dim ConnectForm As New PPH1503ConnectForm
         ConnectForm.ShowDialog(Me)
@@ -361,7 +361,7 @@ Partial Public Class PPH1503Form
     ''' 1-based step number in column 0, and removal always takes the row at index numStep, so
     ''' trailing rows go.
     ''' </summary>
-    Private Sub NumericUpDown8_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numStep.ValueChanged
+    Private Sub numStep_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numStep.ValueChanged
         Dim I As Integer
         If ch = True Then
             If numStep.Value > st Then
@@ -384,7 +384,7 @@ Partial Public Class PPH1503Form
 
     End Sub
 
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonView.Click
+    Private Sub ButtonView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonView.Click
         Dim I As Integer
         Dim Volt As Single
         Sum = 0
@@ -432,7 +432,7 @@ Partial Public Class PPH1503Form
     ''' step read-back off, send the step count, then send each step and wait for its "ACK". Output
     ''' and external stepping are enabled only after every step is accepted.
     ''' </summary>
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSendprogram.Click
+    Private Sub ButtonSendprogram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSendprogram.Click
         Dim I As Integer
         Dim StepNum As String = ""
         Dim BackData As String = ""
@@ -514,7 +514,7 @@ Partial Public Class PPH1503Form
 
     End Sub
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStopprogram.Click
+    Private Sub ButtonStopprogram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStopprogram.Click
         Try
             ' External stepping is turned off before the output, so no step runs after the output
             ' is switched off.
@@ -533,7 +533,7 @@ Partial Public Class PPH1503Form
 
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonLoad.Click
+    Private Sub ButtonLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonLoad.Click
         Dim openFile As OpenFileDialog
         openFile = New OpenFileDialog
         openFile.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
@@ -545,7 +545,7 @@ Partial Public Class PPH1503Form
         End If
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSaveAs.Click
+    Private Sub ButtonSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSaveAs.Click
 
         Dim saveFile As SaveFileDialog = New SaveFileDialog()
         Dim filepath As String
@@ -569,7 +569,7 @@ Partial Public Class PPH1503Form
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSource.Click
+    Private Sub ButtonSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSource.Click
         ' AckOK is filled by the stop query, and only then is the program current limit copied to
         ' the source current.
         If AckOK <> "" Then
@@ -593,7 +593,7 @@ Partial Public Class PPH1503Form
     End Sub
 
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonProgram.Click
+    Private Sub ButtonProgram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonProgram.Click
         TimerOK = False
         Panel1.BringToFront()
         ButtonProgram.FlatStyle = FlatStyle.Flat
@@ -608,11 +608,11 @@ Partial Public Class PPH1503Form
         DrawPragram(Pic1.CreateGraphics())
     End Sub
 
-    Private Sub ExitToolsStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click, ToolStripButton1.Click
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click, ToolStripButton1.Click
         PPHSeriesForm.Close()
     End Sub
 
-    Private Sub MDIForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub PPH1503Form_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The timers are stopped before disconnecting so none can tick while the link is closing.
         ' Any exception is swallowed so the form still closes.
         If IsSendOK Then
@@ -627,7 +627,7 @@ Partial Public Class PPH1503Form
         End If
     End Sub
 
-    Private Sub MDImain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub PPH1503Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Every polling timer starts off and stays off until something enables it.
         Timer1.Enabled = False
         Timer2.Enabled = False

@@ -26,7 +26,7 @@ Partial Public Class PPH1503Form
 
         End If
     End Sub
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOutput.Click
+    Private Sub ButtonOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOutput.Click
         If IsSendOK = True Then
 
 
@@ -70,7 +70,7 @@ Partial Public Class PPH1503Form
         ButtonDataload.Enabled = False
 
     End Sub
-    Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumVolt.ValueChanged
+    Private Sub NumVolt_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumVolt.ValueChanged
         NumVolt.Maximum = 15.2
 
         ' Voltage above 9.2 V and current above 3.2 A are never both kept. Raising the voltage
@@ -89,7 +89,7 @@ Partial Public Class PPH1503Form
         End If
 
     End Sub
-    Private Sub NumericUpDown2_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles NumCurr.ValueChanged
+    Private Sub NumCurr_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles NumCurr.ValueChanged
         If cobRang.Text = "5A" Then
             NumCurr.Maximum = 5.2
             ' This is the reverse of the voltage handler's rule. In the 5A range, a current above
@@ -114,7 +114,7 @@ Partial Public Class PPH1503Form
         End If
 
     End Sub
-    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobType.SelectedIndexChanged
+    Private Sub cobType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobType.SelectedIndexChanged
         Dim tempstring As String = ""
         Dim SendOK As Boolean = IsSendOK
         ' Pending paints are processed first so the clear is not overdrawn. A CreateGraphics clear
@@ -294,7 +294,7 @@ Partial Public Class PPH1503Form
     End Sub
 
 
-    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRang.SelectedIndexChanged
+    Private Sub cobRang_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRang.SelectedIndexChanged
         If IsSendOK = True Then
             If cobRang.Text = "5A" Then
                 NumCurr.Maximum = 5.2
@@ -318,7 +318,7 @@ Partial Public Class PPH1503Form
             SendCurrRang()
         End If
     End Sub
-    Private Sub ComboBox8_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobPulseMode.SelectedIndexChanged
+    Private Sub cobPulseMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobPulseMode.SelectedIndexChanged
         If IsSendOK = True Then
 
 
@@ -340,7 +340,7 @@ Partial Public Class PPH1503Form
         End If
 
     End Sub
-    Private Sub NumericUpDown4_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles NumPulseintTime.ValueChanged
+    Private Sub NumPulseintTime_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles NumPulseintTime.ValueChanged
         Dim Times As Integer
         Dim tempstring As String = ""
         tempstring = Str(NumPulseintTime.Value)
@@ -382,7 +382,7 @@ Partial Public Class PPH1503Form
 
     End Sub
 
-    Private Sub NumericUpDown3_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseDelay.ValueChanged
+    Private Sub NumPulseDelay_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseDelay.ValueChanged
         If IsSendOK = True Then
 
 
@@ -395,7 +395,7 @@ Partial Public Class PPH1503Form
             End If
         End If
     End Sub
-    Private Sub NumericUpDown5_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseLevel.ValueChanged
+    Private Sub NumPulseLevel_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseLevel.ValueChanged
         If IsSendOK = True Then
             If cobType.Text = "LINTegration" Then
                 SendLintLevel()
@@ -458,7 +458,7 @@ Partial Public Class PPH1503Form
         End If
     End Sub
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDataload.Click
+    Private Sub ButtonDataload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDataload.Click
         Dim tempstring As String = ""
         NumVC = 72
         Timer2.Enabled = False

@@ -121,41 +121,41 @@ Partial Public Class PPH1503Form
         End If
     End Sub
 
-    Private Sub NumericUpDown7_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumintRate.ValueChanged
+    Private Sub NumintRate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumintRate.ValueChanged
         SendPLC()
 
     End Sub
 
-    Private Sub ComboBox7_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobLimMode.SelectedIndexChanged
+    Private Sub cobLimMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobLimMode.SelectedIndexChanged
         Sendlimmode()
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobPowOnSetup.SelectedIndexChanged
+    Private Sub cobPowOnSetup_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobPowOnSetup.SelectedIndexChanged
         Sendpos()
 
     End Sub
 
 
-    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRelaycon.SelectedIndexChanged
+    Private Sub cobRelaycon_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRelaycon.SelectedIndexChanged
         Sendrel()
 
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxOVP.CheckedChanged
+    Private Sub CheckBoxOVP_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxOVP.CheckedChanged
         SendovpOK()
     End Sub
 
-    Private Sub NumericUpDown9_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numOVP.ValueChanged
+    Private Sub numOVP_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numOVP.ValueChanged
 
         Sendovp()
     End Sub
 
-    Private Sub ComboBox5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRecallSetup.SelectedIndexChanged
+    Private Sub cobRecallSetup_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobRecallSetup.SelectedIndexChanged
 
         Sendrcl()
 
     End Sub
-    Private Sub ComboBox6_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobTimediv.SelectedIndexChanged
+    Private Sub cobTimediv_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobTimediv.SelectedIndexChanged
         ' Timer2 is held off while the scale changes and restarted only when TimeCurrTimer2 is 0.
         Timer2.Enabled = False
         Dim C6Num As Integer
@@ -326,7 +326,7 @@ Partial Public Class PPH1503Form
         End If
     End Sub
 
-    Private Sub ComboBox9_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobCurrdiv.SelectedIndexChanged
+    Private Sub cobCurrdiv_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobCurrdiv.SelectedIndexChanged
         Timer2.Enabled = False
         Dim V6Num As Integer
         V6Num = Val(cobCurrdiv.Text)
@@ -355,7 +355,7 @@ Partial Public Class PPH1503Form
         ReDrawPcur()
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReload.Click
+    Private Sub ButtonReload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReload.Click
         Dim bufvp, BUF As String
         bufvp = ""
         BUF = ""
@@ -372,7 +372,7 @@ Partial Public Class PPH1503Form
         End Try
     End Sub
 
-    Private Sub NumericUpDown10_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseAver.ValueChanged
+    Private Sub NumPulseAver_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseAver.ValueChanged
         If IsSendOK Then
             SendAverRead()
         End If

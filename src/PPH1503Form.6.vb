@@ -345,7 +345,7 @@ Partial Public Class PPH1503Form
 
     End Sub
 
-    Private Sub ButSaveReal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSetting.Click
+    Private Sub ButSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSetting.Click
         PPH1503SettingForm.ShowDialog(Me)
     End Sub
 
@@ -384,10 +384,10 @@ Partial Public Class PPH1503Form
         ActionToolStripMenuItem.Enabled = True
     End Sub
 
-    Private Sub ButLoadReal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButData.Click
+    Private Sub ButData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButData.Click
         PPH1503DataForm.ShowDialog(Me)
     End Sub
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ToolStripStatusLabel.Text = "Reading........."
         PPH.SendCMD("sens:pcur:sync off")
         ' Sync is off and averaging is set to 5000 before DrawPcur reads the waveform.

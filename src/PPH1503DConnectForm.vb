@@ -141,7 +141,7 @@ Public Class PPH1503DConnectForm
 
     End Sub
 
-    Sub Able()
+    Sub EnableControls()
         PPH1503DForm.ButtonView.Enabled = True
         PPH1503DForm.ButtonStopprogram.Enabled = True
         PPH1503DForm.ButtonOutput.Enabled = True

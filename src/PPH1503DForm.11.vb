@@ -37,7 +37,7 @@ Partial Public Class PPH1503DForm
     End Sub
 
     Private Sub Pic1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Pic1.Paint
-        DrawPragram(e.Graphics)
+        DrawProgram(e.Graphics)
     End Sub
 
     Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
@@ -145,7 +145,7 @@ Partial Public Class PPH1503DForm
         AboutBox.ShowDialog(Me)
     End Sub
 
-    Sub DrawPragram(ByVal Pic As System.Drawing.Graphics)
+    Sub DrawProgram(ByVal Pic As System.Drawing.Graphics)
         Dim xi, j, ri As Integer
         Dim pn2 As New Pen(Color.White, 1)
         Dim pnA As New Pen(Color.GreenYellow, 1)
@@ -276,7 +276,7 @@ Partial Public Class PPH1503DForm
         Next
 
         Using g As Graphics = Pic1.CreateGraphics
-            DrawPragram(g)
+            DrawProgram(g)
         End Using
     End Sub
 
@@ -299,7 +299,7 @@ Partial Public Class PPH1503DForm
             DA(n) = DataAll(2, n) * 25 / tempPGC
         Next
         Using g As Graphics = Pic1.CreateGraphics
-            DrawPragram(g)
+            DrawProgram(g)
         End Using
 
     End Sub

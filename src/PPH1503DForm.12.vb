@@ -659,7 +659,7 @@ Partial Public Class PPH1503DForm
         GroupBoxVandI.Enabled = False
         GroupBoxVandI2.Enabled = False
 
-        Enable()
+        DisableControls()
         cobProgramVolt.Enabled = False
         cobProgramCurr.Enabled = False
         ch = True

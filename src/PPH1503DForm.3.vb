@@ -126,7 +126,7 @@ Partial Public Class PPH1503DForm
         ' The voltage and current group boxes start disabled on both channels.
         GroupBoxVandI.Enabled = False
         GroupBoxVandI2.Enabled = False
-        Enable()
+        DisableControls()
 
         cobProgramVolt.Enabled = False
         cobProgramCurr.Enabled = False

@@ -127,7 +127,7 @@ Partial Public Class PPH1503DForm
         p.ShowDialog(Me)
         ' Nothing is refreshed unless the connect dialog left IsSendOK set.
         If IsSendOK Then
-            Call Able()
+            Call EnableControls()
             Call ReadPPH()
             ' A timer restarts only if it was flagged as running before and its channel is still
             ' in "V AND I" mode.
@@ -170,7 +170,7 @@ Partial Public Class PPH1503DForm
         End If
     End Sub
 
-    Public Sub Able()
+    Public Sub EnableControls()
         ButtonView.Enabled = True
         ButtonStopprogram.Enabled = True
         ButtonOutput.Enabled = True
@@ -586,7 +586,7 @@ Partial Public Class PPH1503DForm
 
             LastData = True
 
-            Call DrawPragram(Pic1.CreateGraphics)
+            Call DrawProgram(Pic1.CreateGraphics)
             ButtonSendprogram.Enabled = True
             cobProgramVolt.Enabled = True
             cobProgramCurr.Enabled = True

@@ -193,7 +193,7 @@ Partial Public Class PPH1503DForm
         GroupBoxPicture.Visible = False
 
         ButtonStopprogram.Enabled = False
-        DrawPragram(Pic1.CreateGraphics)
+        DrawProgram(Pic1.CreateGraphics)
 
     End Sub
     Private Sub ButtonRear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRear.Click
@@ -284,7 +284,7 @@ Partial Public Class PPH1503DForm
     ''' <summary>
     ''' Disables the controls of both channels, including program view and stop.
     ''' </summary>
-    Public Sub Enable() '關閉按鈕
+    Public Sub DisableControls() '關閉按鈕
 
         ButtonView.Enabled = False
         ButtonStopprogram.Enabled = False

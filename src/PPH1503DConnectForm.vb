@@ -36,9 +36,8 @@ Public Class PPH1503DConnectForm
             ' This lets the window handle pending messages while the list is built, so other
             ' events can run during the loop.
             Application.DoEvents()
-            Dim resDescrip As String = ""
-            Dim intfNum_Renamed As Short
-            ResourceManager.GetLocalManager().ParseResource(res, interfaceType, intfNum_Renamed)
+            Dim interfaceNumber As Short
+            ResourceManager.GetLocalManager().ParseResource(res, interfaceType, interfaceNumber)
             If (res.Contains("USB")) Then
                 ComboBox1.Items.Add(res)
                 If ((res.Contains("USB0"))) Then

@@ -19,8 +19,8 @@ Public Class PPH1503DDataForm
 #Region "数据Form载入"
     Private k As Integer
     Private j As Integer
-    Private maxcurr As Integer
-    Private mincurr As Integer
+    Private maxIndex As Integer
+    Private minIndex As Integer
 
     Private Sub DataForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Owner = PPH1503DForm
@@ -40,10 +40,10 @@ Public Class PPH1503DDataForm
 
                 Dim aver As Single = 0.0!
 
-                ' maxcurr and mincurr end as sample indexes, not currents; the save file writes
-                ' them and the double-click handlers use them as row numbers.
-                maxcurr = 0
-                mincurr = 0
+                ' maxIndex and minIndex end as sample indexes; the save file writes them and the
+                ' double-click handlers use them as row numbers.
+                maxIndex = 0
+                minIndex = 0
 
 
                 ' The new-row placeholder cannot be removed, so Clear keeps it.
@@ -51,8 +51,8 @@ Public Class PPH1503DDataForm
 
                 Dim i As Integer
                 For i = 0 To j - 1
-                    If RealCurr(i) > RealCurr(maxcurr) Then maxcurr = i
-                    If RealCurr(i) < RealCurr(mincurr) Then mincurr = i
+                    If RealCurr(i) > RealCurr(maxIndex) Then maxIndex = i
+                    If RealCurr(i) < RealCurr(minIndex) Then minIndex = i
                     aver += RealCurr(i)
 
                     Me.DataGridView1.Rows.Add()
@@ -64,8 +64,8 @@ Public Class PPH1503DDataForm
                     ' RealCurr holds A; the grid shows mA.
                     Me.DataGridView1.CurrentCell.Value = RealCurr(i) * 1000!
                 Next
-                Me.MaxTB.Text = RealCurr(maxcurr) * 1000!
-                Me.MinTB.Text = RealCurr(mincurr) * 1000!
+                Me.MaxTB.Text = RealCurr(maxIndex) * 1000!
+                Me.MinTB.Text = RealCurr(minIndex) * 1000!
                 Me.AverTB.Text = aver / Math.Max(j - k, 1) * 1000
 
             End If
@@ -85,7 +85,6 @@ Public Class PPH1503DDataForm
 #Region "保存到文件"
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim fileName As String
-        Dim fileDir As String
 
         Dim filesave As New SaveFileDialog
         filesave.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
@@ -94,34 +93,33 @@ Public Class PPH1503DDataForm
 
         If filesave.ShowDialog(Me) = DialogResult.OK Then
             fileName = filesave.FileName
-            fileDir = My.Computer.FileSystem.GetParentPath(fileName)
-            Dim studentsFile As New IO.StreamWriter(fileName, False)
+            Dim dataFile As New IO.StreamWriter(fileName, False)
 
             If Trim(fileName) = "" Then
                 MsgBox("Please enter file name.")
             Else
                 Try
 
-                    studentsFile.WriteLine("Test Time(S):," & Me.StopTB.Text & ",")
-                    studentsFile.WriteLine("Cycle Time(ms):," & Me.CycleTB.Text & ",")
-                    studentsFile.WriteLine("Max(mA):," & Me.MaxTB.Text & "," & maxcurr & ",")
-                    studentsFile.WriteLine("Min(mA):," & Me.MinTB.Text & "," & mincurr & ",")
-                    studentsFile.WriteLine("Average(mA):," & Me.AverTB.Text & ",")
-                    studentsFile.WriteLine("Time(ms):,Current(A):,,")
+                    dataFile.WriteLine("Test Time(S):," & Me.StopTB.Text & ",")
+                    dataFile.WriteLine("Cycle Time(ms):," & Me.CycleTB.Text & ",")
+                    dataFile.WriteLine("Max(mA):," & Me.MaxTB.Text & "," & maxIndex & ",")
+                    dataFile.WriteLine("Min(mA):," & Me.MinTB.Text & "," & minIndex & ",")
+                    dataFile.WriteLine("Average(mA):," & Me.AverTB.Text & ",")
+                    dataFile.WriteLine("Time(ms):,Current(A):,,")
 
 
                     Dim i As Integer
                     For i = 0 To j - k - 1
                         ' Current is written as held in RealCurr, in A, not the mA shown in the
                         ' grid; time is the sample index times the cycle time.
-                        studentsFile.WriteLine((i + k) * RealCycleTime & "," & RealCurr(i + k).ToString(Globalization.CultureInfo.InvariantCulture) & ",")
+                        dataFile.WriteLine((i + k) * RealCycleTime & "," & RealCurr(i + k).ToString(Globalization.CultureInfo.InvariantCulture) & ",")
                     Next
 
                 Catch Ex As Exception
                     MsgBox(Ex.ToString)
                 Finally
 
-                    studentsFile.Close()
+                    dataFile.Close()
                 End Try
             End If
         End If
@@ -133,10 +131,10 @@ Public Class PPH1503DDataForm
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim openfile As New OpenFileDialog
         Dim fileName As String
-        Dim _CNT As Integer = 0
+        Dim rowIndex As Integer = 0
         Dim data() As String
-        Dim studentsFile As IO.StreamReader = Nothing
-        Dim test As String
+        Dim dataFile As IO.StreamReader = Nothing
+        Dim dataLine As String
 
         Dim i As Integer = 0
         Dim flag As Boolean = False
@@ -148,7 +146,7 @@ Public Class PPH1503DDataForm
 
             If Trim(fileName) <> "" And My.Computer.FileSystem.FileExists(fileName) Then
                 Try
-                    studentsFile = New IO.StreamReader(fileName, False)
+                    dataFile = New IO.StreamReader(fileName, False)
 
                     Dim line As Integer = -6
                     Dim Str1 As String
@@ -159,9 +157,9 @@ Public Class PPH1503DDataForm
                     ' Only the first six lines are read as headers, so the "Time(ms):" line must
                     ' be among them or flag stays False and the file is rejected. Peek returns -1
                     ' at end of file.
-                    Do While studentsFile.Peek() > 0 And line < 0
+                    Do While dataFile.Peek() > 0 And line < 0
                         If line < 0 Then
-                            Str1 = studentsFile.ReadLine()
+                            Str1 = dataFile.ReadLine()
                             data = Split(Str1, ",")
 
                             ' Keys match with spaces removed, case ignored and the colon optional.
@@ -179,10 +177,10 @@ Public Class PPH1503DDataForm
                                     Me.CycleTB.Text = RealCycleTime
                                 Case "max(ma):", "max(ma)"
                                     MaxTB.Text = data(1)
-                                    maxcurr = Val(data(2))
+                                    maxIndex = Val(data(2))
                                 Case "min(ma):", "min(ma)"
                                     MinTB.Text = data(1)
-                                    mincurr = Val(data(2))
+                                    minIndex = Val(data(2))
                                 Case "average(ma):", "average(ma)"
                                     AverTB.Text = data(1)
                                 Case "time(ms):", "time(ms)"
@@ -206,17 +204,17 @@ Public Class PPH1503DDataForm
 
                         RealCount = (RightX - LeftX) * 1000! / RealCycleTime
 
-                        Do While studentsFile.Peek() > 0 And _CNT < (RightX - LeftX) * 1000! / RealCycleTime
-                            test = studentsFile.ReadLine()
-                            data = Split(test, ",")
-                            Me.DataGridView1.CurrentCell = Me.DataGridView1(0, _CNT)
+                        Do While dataFile.Peek() > 0 And rowIndex < (RightX - LeftX) * 1000! / RealCycleTime
+                            dataLine = dataFile.ReadLine()
+                            data = Split(dataLine, ",")
+                            Me.DataGridView1.CurrentCell = Me.DataGridView1(0, rowIndex)
                             ' Val gives 0 for text that is not a number instead of throwing. A
                             ' file shorter than N rows leaves the remaining rows empty.
                             Me.DataGridView1.CurrentCell.Value = Val(data(0))
-                            Me.DataGridView1.CurrentCell = Me.DataGridView1(1, _CNT)
+                            Me.DataGridView1.CurrentCell = Me.DataGridView1(1, rowIndex)
                             Me.DataGridView1.CurrentCell.Value = Val(data(1))
 
-                            _CNT += 1
+                            rowIndex += 1
                         Loop
 
                         ' Draw is enabled only after a load that found the data header.
@@ -230,8 +228,8 @@ Public Class PPH1503DDataForm
                 Catch Ex As Exception
                     MsgBox(Ex.ToString)
                 Finally
-                    If (studentsFile IsNot Nothing) Then
-                        studentsFile.Close()
+                    If (dataFile IsNot Nothing) Then
+                        dataFile.Close()
                     End If
                 End Try
             Else
@@ -267,7 +265,7 @@ Public Class PPH1503DDataForm
 
     Private Sub MaxTB_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MaxTB.DoubleClick
         ' An index outside the grid rows makes this assignment throw.
-        Me.DataGridView1.CurrentCell = Me.DataGridView1(1, maxcurr - k)
+        Me.DataGridView1.CurrentCell = Me.DataGridView1(1, maxIndex - k)
     End Sub
 
     Private Sub MaxTB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaxTB.TextChanged
@@ -276,7 +274,7 @@ Public Class PPH1503DDataForm
 
 
     Private Sub MinTB_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MinTB.DoubleClick
-        Me.DataGridView1.CurrentCell = Me.DataGridView1(1, mincurr - k)
+        Me.DataGridView1.CurrentCell = Me.DataGridView1(1, minIndex - k)
     End Sub
 
     Private Sub MinTB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MinTB.TextChanged

@@ -4,13 +4,13 @@ Partial Public Class PPH1503DForm
 #Region "re define"
 
     Sub ReadVI2()
-        Dim VoltageDVM As String = ""
+        Dim nplcDVM As String = ""
         Dim ModeDVM As String = ""
         Dim relDVM As String = ""
         Dim ovpstatDVM As String = ""
 
-        PPH.SendQuery("sens2:nplc?", VoltageDVM)
-        NumintRate2.Value = Val(VoltageDVM)
+        PPH.SendQuery("sens2:nplc?", nplcDVM)
+        NumintRate2.Value = Val(nplcDVM)
         PPH.SendQuery("curr2:type?", ModeDVM)
         cobLimMode2.Text = Trim(ModeDVM)
         PPH.SendQuery("outp2:rel?", relDVM)
@@ -195,7 +195,7 @@ Partial Public Class PPH1503DForm
             AllTimerClose()
         End If
         Dim TimeDiv As Integer = Val(cobTimediv.Text)
-        C6 = TimeDiv
+        TimeDivValue = TimeDiv
 
         If InStr(cobTimediv.Text, "us") Then
             If TimeDiv > 33 Then
@@ -221,7 +221,7 @@ Partial Public Class PPH1503DForm
             Zoomin = 500 / Nzoom
             HScrollBar1.Maximum = Fix(5000# / Nzoom) + 9
         Else
-            C6 = 16.7
+            TimeDivValue = 16.7
             Nzoom = 5000
             Zoomin = 0.1
             HScrollBar1.Maximum = 9
@@ -240,7 +240,7 @@ Partial Public Class PPH1503DForm
     End Sub
     Sub ReDrawPcur()
         Dim i As Integer = 0
-        Dim A1, B1 As Single
+        Dim y1, y2 As Single
         Application.DoEvents()
         ToolStripStatusLabel.Text = "It's drawing..."
 
@@ -254,36 +254,36 @@ Partial Public Class PPH1503DForm
             ' PD(4999). PD must therefore hold at least 5000 samples.
             If Hvalue + i > 4998 Then Exit For
             ' Samples are scaled by 1000, so PD is read here in amperes and plotted in mA. The
-            ' trace spans 5 divisions of V6 above the offset Vvalue, is clamped to 0..1 and then
-            ' mapped to 360 units. For example, with V6 = 100 and Vvalue = 0, a sample of 0.25 A
+            ' trace spans 5 divisions of CurrDivValue above the offset Vvalue, is clamped to 0..1 and then
+            ' mapped to 360 units. For example, with CurrDivValue = 100 and Vvalue = 0, a sample of 0.25 A
             ' gives 250 / 500 = 0.5, which is drawn at 180.
-            A1 = (PD(Hvalue + i) * 1000 - Vvalue) / (V6 * 5)
-            B1 = (PD(Hvalue + i + 1) * 1000 - Vvalue) / (V6 * 5)
+            y1 = (PD(Hvalue + i) * 1000 - Vvalue) / (CurrDivValue * 5)
+            y2 = (PD(Hvalue + i + 1) * 1000 - Vvalue) / (CurrDivValue * 5)
 
-            If A1 < 0 Then A1 = 0
-            If A1 > 1 Then A1 = 1
-            If B1 < 0 Then B1 = 0
-            If B1 > 1 Then B1 = 1
-            pic.DrawLine(MypenVC, i, A1 * 360, i + 1, B1 * 360)
+            If y1 < 0 Then y1 = 0
+            If y1 > 1 Then y1 = 1
+            If y2 < 0 Then y2 = 0
+            If y2 > 1 Then y2 = 1
+            pic.DrawLine(MypenVC, i, y1 * 360, i + 1, y2 * 360)
         Next
         ' The loop stops at Nzoom - 2. This draws the last segment of the window unless the loop
         ' already left early at the buffer end.
         If Hvalue + i <= 4998 Then
-            A1 = (PD(Hvalue + i) * 1000 - Vvalue) / (V6 * 5)
-            B1 = (PD(Hvalue + i + 1) * 1000 - Vvalue) / (V6 * 5)
+            y1 = (PD(Hvalue + i) * 1000 - Vvalue) / (CurrDivValue * 5)
+            y2 = (PD(Hvalue + i + 1) * 1000 - Vvalue) / (CurrDivValue * 5)
 
-            If A1 < 0 Then A1 = 0
-            If A1 > 1 Then A1 = 1
-            If B1 < 0 Then B1 = 0
-            If B1 > 1 Then B1 = 1
-            pic.DrawLine(MypenVC, i, A1 * 360, i + 1, B1 * 360)
+            If y1 < 0 Then y1 = 0
+            If y1 > 1 Then y1 = 1
+            If y2 < 0 Then y2 = 0
+            If y2 > 1 Then y2 = 1
+            pic.DrawLine(MypenVC, i, y1 * 360, i + 1, y2 * 360)
         End If
 
         ToolStripStatusLabel.Text = "OK"
 
     End Sub
     Private Sub HScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar1.Scroll
-        Szoom = CSng(HScrollBar1.Value) * 10 * C6
+        Szoom = CSng(HScrollBar1.Value) * 10 * TimeDivValue
         ' Each scroll step moves by one whole window of Nzoom samples.
         Hvalue = HScrollBar1.Value * Nzoom
         ReDrawPcur()
@@ -381,7 +381,7 @@ Partial Public Class PPH1503DForm
             AllTimerClose()
         End If
         Dim CurrDiv As Integer = Val(cobCurrdiv.Text)
-        V6 = CurrDiv
+        CurrDivValue = CurrDiv
         If InStr(cobCurrdiv.Text, "mA") Then
             VScrollBar1.Maximum = 1000# / CurrDiv + 9
             ' For mA ranges this is the zero-offset position. For example, at 100 mA the Maximum
@@ -390,7 +390,7 @@ Partial Public Class PPH1503DForm
         Else
             VScrollBar1.Maximum = 9
             ' Non-mA ranges are treated as 1 A per division.
-            V6 = 1000
+            CurrDivValue = 1000
         End If
         ' Setting Value raises no Scroll event, so the offset follows the bar's zero position here.
         Vvalue = 0
@@ -403,14 +403,13 @@ Partial Public Class PPH1503DForm
     End Sub
     Private Sub VScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles VScrollBar1.Scroll
         ' The top of the bar gives the largest offset. The -9 matches the +9 added to Maximum.
-        Vvalue = (VScrollBar1.Maximum - VScrollBar1.Value - 9) * V6
+        Vvalue = (VScrollBar1.Maximum - VScrollBar1.Value - 9) * CurrDivValue
         ReDrawPcur()
     End Sub
 #End Region
 #Region "Revive"
     Private Sub ButtonReload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReload.Click
-        Dim VoltageDVM As String = ""
-        Dim OneData As String = ""
+        Dim LintDVM As String = ""
         Application.DoEvents()
         LabelSourceDVM.Text = "0.0000 A"
         Try
@@ -418,8 +417,8 @@ Partial Public Class PPH1503DForm
             ' The value is scaled by 1000 before the long-integration query, which may block for a
             ' long time.
             TimeOutS = NumPulseDelay.Value * 1000
-            PPH.SendQuery("meas:lint?", VoltageDVM)
-            LabelSourceDVM.Text = Format(Math.Round(Val(VoltageDVM), 4), "0.0000") + " A"
+            PPH.SendQuery("meas:lint?", LintDVM)
+            LabelSourceDVM.Text = Format(Math.Round(Val(LintDVM), 4), "0.0000") + " A"
 
         Catch ex As Exception
             LabelSourceDVM.Text = "TimeOUT"

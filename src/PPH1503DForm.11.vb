@@ -4,9 +4,7 @@ Partial Public Class PPH1503DForm
 
     Private Sub ButtonReload2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReload2.Click
         Dim r As String
-        Dim rr As String
         r = ""
-        rr = ""
         'Read From DVM
         System.Windows.Forms.Application.DoEvents()
         ' The old reading is cleared before the query, so a failed read never leaves a stale value
@@ -353,7 +351,7 @@ Partial Public Class PPH1503DForm
     Private Sub ButRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButRun.Click
 
         Dim rstr As String
-        Dim curqk0, curqk1, p1 As Long
+        Dim StartCount, EndCount, ElapsedMs As Long
 
         rstr = ""
         Try
@@ -368,18 +366,18 @@ Partial Public Class PPH1503DForm
             ButtonPCWCH2.FlatStyle = FlatStyle.Flat
             ButtonPCWCH1.Enabled = False
             ButtonPCWCH2.Enabled = False
-            Dim BZ As Integer
+            Dim SampleCount As Integer
             ' This is the number of samples in the run, truncated by Int. For example, 10 s at a
             ' 300 ms cycle gives 33 samples. It must not exceed the 4,320,001 slots of RealCurr.
-            BZ = Int(RealTestTime * 1000 / RealCycleTime)
+            SampleCount = Int(RealTestTime * 1000 / RealCycleTime)
 
             Timer4.Enabled = True
             Timer4.Start()
             RealtimeStart = True
             RealCount = 0
-            Do While RealCount < BZ
+            Do While RealCount < SampleCount
                 QueryPerformanceFrequency(PerformFreq) ' 获取时钟频率 
-                QueryPerformanceCounter(curqk0) ' 获取起始时钟数 
+                QueryPerformanceCounter(StartCount) ' 获取起始时钟数 
                 ' RealtimeStart is cleared by PulseCurrentTool, which can run during DoEvents. The
                 ' run then stops before the next query.
                 If RealtimeStart = False Then Exit Sub
@@ -387,18 +385,18 @@ Partial Public Class PPH1503DForm
                 RealCurr(RealCount) = Val(rstr)
                 RealCount = RealCount + 1
 
-                QueryPerformanceCounter(curqk1) ' 获取终止时钟数 
+                QueryPerformanceCounter(EndCount) ' 获取终止时钟数 
                 ' This lets clicks and repaints run between samples.
                 System.Windows.Forms.Application.DoEvents()
                 ' Elapsed time in milliseconds since this sample began. With a counter frequency
-                ' of 10,000,000 and a 500,000-tick difference, p1 = 50.
-                p1 = 1000 * (curqk1 - curqk0) / PerformFreq
+                ' of 10,000,000 and a 500,000-tick difference, ElapsedMs = 50.
+                ElapsedMs = 1000 * (EndCount - StartCount) / PerformFreq
                 ' The loop spins until a full RealCycleTime has passed since this sample began, so
                 ' the query time counts toward the cycle. The UI is not pumped while it spins,
                 ' only by the DoEvents call above.
-                Do While p1 < RealCycleTime
-                    QueryPerformanceCounter(curqk1)  ' 获取终止时钟数 
-                    p1 = 1000 * (curqk1 - curqk0) / PerformFreq
+                Do While ElapsedMs < RealCycleTime
+                    QueryPerformanceCounter(EndCount)  ' 获取终止时钟数 
+                    ElapsedMs = 1000 * (EndCount - StartCount) / PerformFreq
                 Loop
             Loop
 
@@ -439,13 +437,11 @@ Partial Public Class PPH1503DForm
     End Sub
 
     Sub DrawRealTime(ByVal Pic As System.Drawing.Graphics)
-        Dim xi, j As Integer
+        Dim xi As Integer
         Dim pn As New Pen(Color.White, 2)
-        Dim Hstr As String
         Dim XX1, XX2, YY1, YY2 As Single
         Dim SBY As SolidBrush
         Dim FD As Font
-        Hstr = ""
         SBY = New SolidBrush(Color.Yellow)
         FD = New Font("Arial", 10)
 
@@ -518,8 +514,6 @@ Partial Public Class PPH1503DForm
                 pn.Color = Color.Red
                 pn.DashStyle = Drawing2D.DashStyle.Solid
 
-                Dim k As Integer
-                k = 0
                 For xi = 0 To RealCount - 2
                     If RealCurr(xi) * 1000 > RealMaxY Then
                         YY1 = 350

@@ -12,8 +12,8 @@ Partial Public Class PPH1503DForm
 #Region "即時IV圖"
     Public Sub DrawZoomPix(ByVal Pic As Graphics)
         Dim a As Integer
-        Dim p1 As Integer
-        Dim p2 As Integer
+        Dim FirstSample As Integer
+        Dim LastSample As Integer
 
         Dim MyDashpen As Pen = New Pen(Color.White, 2)
 
@@ -21,10 +21,10 @@ Partial Public Class PPH1503DForm
         Dim My_Font As Font
         My_Brush = New SolidBrush(Color.Yellow)
         My_Font = New Font("Arial", 10)
-        Dim a1 As Single
-        Dim a2 As Single
-        Dim a3 As Single
-        Dim a4 As Single
+        Dim XX1 As Single
+        Dim XX2 As Single
+        Dim YY1 As Single
+        Dim YY2 As Single
 
 
         Try
@@ -57,13 +57,13 @@ Partial Public Class PPH1503DForm
             For a = 50 To 550 Step 50
                 MP.MyGraphic.DrawString(Format(Math.Round(((RightX - LeftX) / 10 * ((a / 50) - 1)) + LeftX, 1), "0.0"), My_Font, My_Brush, a - 10, 375)
             Next
-            MP.MyGraphic.DrawString(Format(Math.Round(CDbl(RealMaxY), 1), "0.0"), My_Font, My_Brush, 20, 15)
+            MP.MyGraphic.DrawString(Format(Math.Round(RealMaxY, 1), "0.0"), My_Font, My_Brush, 20, 15)
             ' The loop stops at a = 315, giving nine inner labels at tenths of the span. The
             ' minimum and maximum labels are drawn separately.
             For a = 35 To 330 Step 35
                 MP.MyGraphic.DrawString(Format(Math.Round(((RealMaxY - RealMinY) / 10 * (a / 35)) + RealMinY, 1), "0.0"), My_Font, My_Brush, 20, 365 - a)
             Next
-            MP.MyGraphic.DrawString(Format(Math.Round(CDbl(RealMinY), 1), "0.0"), My_Font, My_Brush, 20, 365)
+            MP.MyGraphic.DrawString(Format(Math.Round(RealMinY, 1), "0.0"), My_Font, My_Brush, 20, 365)
 
             My_Brush = New SolidBrush(Color.Yellow)
             My_Font = New Font("Arial", 8)
@@ -107,35 +107,35 @@ Partial Public Class PPH1503DForm
             If ZoomOK = True Then
                 MyDashpen.Color = Color.Red
                 MyDashpen.DashStyle = Drawing2D.DashStyle.Solid
-                p1 = CInt((LeftX - 0) * 1000 / RealCycleTime)
+                FirstSample = CInt(LeftX * 1000 / RealCycleTime)
                 ' Stops two samples short of RightX because each step also reads RealCurr(a + 1).
-                p2 = (RightX * 1000 / RealCycleTime) - 2
-                For a = p1 To p2 Step 1
+                LastSample = (RightX * 1000 / RealCycleTime) - 2
+                For a = FirstSample To LastSample Step 1
 
                     ' Maps sample index to plot x. Index = seconds * 1000 / RealCycleTime. For
                     ' example, RealCycleTime = 100, LeftX = 2 and RightX = 4 give indexes 20 to
                     ' 40, with 20 landing at 0 and 40 at 5000.
-                    a1 = ((a - LeftX * 1000 / RealCycleTime) * 5000) / (((RightX - LeftX) * 1000) / RealCycleTime)
-                    a2 = (((a + 1) - LeftX * 1000 / RealCycleTime) * 5000) / (((RightX - LeftX) * 1000) / RealCycleTime)
+                    XX1 = ((a - LeftX * 1000 / RealCycleTime) * 5000) / (((RightX - LeftX) * 1000) / RealCycleTime)
+                    XX2 = (((a + 1) - LeftX * 1000 / RealCycleTime) * 5000) / (((RightX - LeftX) * 1000) / RealCycleTime)
 
                     ' Current is scaled by 1000 before it is compared with RealMaxY. Any point
                     ' above RealMaxY is pinned to the top border at 350.
                     If RealCurr(a) * 1000 > RealMaxY Then
-                        a3 = 350
+                        YY1 = 350
                     Else
                         ' Linear fit of [RealMinY, RealMaxY] onto 0 to 350. RealMaxY must differ
                         ' from RealMinY.
-                        a3 = ((RealCurr(a) * 1000 - RealMinY) / (RealMaxY - RealMinY)) * 350
+                        YY1 = ((RealCurr(a) * 1000 - RealMinY) / (RealMaxY - RealMinY)) * 350
                     End If
 
                     If RealCurr(a + 1) * 1000 > RealMaxY Then
-                        a4 = 350
+                        YY2 = 350
                     Else
-                        a4 = ((RealCurr(a + 1) * 1000 - RealMinY) / (RealMaxY - RealMinY)) * 350
+                        YY2 = ((RealCurr(a + 1) * 1000 - RealMinY) / (RealMaxY - RealMinY)) * 350
 
                     End If
 
-                    MP.MyGraphic.DrawLine(MyDashpen, a1, a3, a2, a4)
+                    MP.MyGraphic.DrawLine(MyDashpen, XX1, YY1, XX2, YY2)
                 Next
             End If
 

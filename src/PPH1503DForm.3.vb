@@ -199,18 +199,18 @@ Partial Public Class PPH1503DForm
     End Sub
 
     Public Sub SendCurrent(ByVal CH As Integer)
-        Dim NumCurrent As Decimal
+        Dim CurrentScale As Decimal
         ' Channel-1 current scale factor, chosen by exact match on the range text. On the 500mA
         ' range a box value of 250 is sent as 0.25. Any text not listed falls back to 1, so the
         ' value goes out unchanged.
         If cobRang.Text = "5A(5A or 10A)" Then
-            NumCurrent = 1
+            CurrentScale = 1
         ElseIf cobRang.Text = "500mA" Then
-            NumCurrent = 0.001D
+            CurrentScale = 0.001D
         ElseIf cobRang.Text = "5mA" Then
-            NumCurrent = 0.001D
+            CurrentScale = 0.001D
         Else
-            NumCurrent = 1
+            CurrentScale = 1
         End If
 
         ' Only channel 1 is multiplied by the range factor; channel 2 is sent exactly as entered.
@@ -223,7 +223,7 @@ Partial Public Class PPH1503DForm
                 Call ReadNrc2()
             End If
         Else
-            If Not PPH.SendCMD("sour" & CH & ":curr " & (NumCurr.Value * NumCurrent).ToString(cultureFormat)) Then
+            If Not PPH.SendCMD("sour" & CH & ":curr " & (NumCurr.Value * CurrentScale).ToString(cultureFormat)) Then
                 MsgBox("Connected Error!", , "Error")
             Else
                 Call ReadNrc()

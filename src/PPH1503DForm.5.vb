@@ -317,9 +317,7 @@ Partial Public Class PPH1503DForm
     End Sub
 
     Public Sub ReadNrv()
-        Dim ReceiveData As String
         Dim ReceiveData_Voltage As String = ""
-        ReceiveData = ""
         ' Errors are skipped; a failed query leaves the reply empty and the label as it was.
         On Error Resume Next
         'measure DAC Volt
@@ -334,9 +332,7 @@ Partial Public Class PPH1503DForm
     End Sub
 
     Public Sub ReadNrv2()
-        Dim ReceiveData As String
         Dim ReceiveData_Voltage As String = ""
-        ReceiveData = ""
         On Error Resume Next
         'measure DAC Volt
         PPH.SendQuery("meas2:volt?", ReceiveData_Voltage)

@@ -99,12 +99,12 @@ Partial Public Class PPH1503DForm
         ' Y positions are passed as -y.
         pic.ScaleTransform(1, -1)
         For x = 0 To 500 Step 50
-            pic.DrawString(Format((Szoom + C6 * (x / 50)), "0.0"), font, brush, x - 10, 5)
+            pic.DrawString(Format((Szoom + TimeDivValue * (x / 50)), "0.0"), font, brush, x - 10, 5)
         Next
         For y = 0 To 360 Step 72
             ' With NumVC at zero the division yields Infinity or NaN rather than an exception, and
             ' that text is printed as the label.
-            pic.DrawString(Str(Vvalue + ((V6 * y) / NumVC)), font, brush, -30, -y - 5)
+            pic.DrawString(Str(Vvalue + ((CurrDivValue * y) / NumVC)), font, brush, -30, -y - 5)
         Next
 
         pic.DrawString("I(mA)", font, brush, 0, -375 - 5)
@@ -432,7 +432,6 @@ Partial Public Class PPH1503DForm
                 Try
                     Dim CSV1 As System.IO.StreamReader
                     Dim StrGetData1 As String
-                    Dim aaa As String()
 
                     ' The first pass only counts lines. Peek returns -1 at end of file, so the
                     ' loop stops there.
@@ -440,7 +439,6 @@ Partial Public Class PPH1503DForm
                     Do While CSV1.Peek() > 0
 
                         StrGetData1 = CSV1.ReadLine() 'Read a line
-                        aaa = Split(StrGetData1, ",")
                         StepsReadFile += 1
                     Loop
                     CSV1.Close()
@@ -503,25 +501,25 @@ Partial Public Class PPH1503DForm
 
     Private Sub numStep_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numStep.ValueChanged
 
-        Dim thisStepAAA As Integer
+        Dim thisStep As Integer
 
         If ch Then
 
             ' st is the current row count. Growing from 3 to 5 adds rows 3 and 4, labelled 4 and
             ' 5, because the label is 1-based.
             If numStep.Value > st Then
-                For thisStepAAA = st To numStep.Value - 1
+                For thisStep = st To numStep.Value - 1
                     ' this is to add row in the form when the Number of Steps increases
                     ProDataGridView.Rows.Add()
-                    ProDataGridView.Rows(thisStepAAA).Cells(0).Value = thisStepAAA + 1
+                    ProDataGridView.Rows(thisStep).Cells(0).Value = thisStep + 1
                 Next
             ElseIf numStep.Value < st Then
                 ' this will delete N number of rows
-                For thisStepAAA = Convert.ToInt32(numStep.Value) To st - 1
+                For thisStep = Convert.ToInt32(numStep.Value) To st - 1
                     ' The index stays fixed at the new count, so each pass removes the next
                     ' trailing row. Shrinking from 5 to 3 removes index 3 twice.
                     ProDataGridView.Rows.RemoveAt(Convert.ToInt32(numStep.Value))
-                Next thisStepAAA
+                Next thisStep
             End If
             st = numStep.Value
         Else
@@ -533,7 +531,7 @@ Partial Public Class PPH1503DForm
     Private Sub ButtonView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonView.Click
         ' This is to analyze the Data before passing them to the PIC18F device
 
-        Dim thisStepAAA As Integer, value_V_MAX As Single, value_I_MAX As Single
+        Dim thisStep As Integer, value_V_MAX As Single, value_I_MAX As Single
 
 
         Sum = 0
@@ -564,25 +562,25 @@ Partial Public Class PPH1503DForm
             End If
 
             'show the total time
-            For thisStepAAA = 0 To numStep.Value - 1
+            For thisStep = 0 To numStep.Value - 1
                 ' Sum is the total program time. Every time is at least 0.001 after GetData
                 ' passes, so Sum is never zero in the division below.
-                Sum += DataAll(0, thisStepAAA)
-            Next thisStepAAA
+                Sum += DataAll(0, thisStep)
+            Next thisStep
 
             DrawStep = numStep.Value - 1
             ReDim Tim(numStep.Value - 1)
             ReDim D(numStep.Value - 1)
             ReDim DA(numStep.Value - 1)
-            For thisStepAAA = 0 To numStep.Value - 1
+            For thisStep = 0 To numStep.Value - 1
                 ' Times are scaled so the whole program spans 300 units. For steps of 1 s and 3 s,
                 ' Sum is 4, giving 75 and 225.
-                Tim(thisStepAAA) = (DataAll(0, thisStepAAA) / Sum) * 300
+                Tim(thisStep) = (DataAll(0, thisStep) / Sum) * 300
                 ' Values are scaled so the full-scale setting maps to 25 units. A value of 2.5
                 ' with a full scale of 10 gives 6.25.
-                D(thisStepAAA) = (DataAll(1, thisStepAAA) * 25 / value_V_MAX)
-                DA(thisStepAAA) = (DataAll(2, thisStepAAA) * 25 / value_I_MAX)
-            Next thisStepAAA
+                D(thisStep) = (DataAll(1, thisStep) * 25 / value_V_MAX)
+                DA(thisStep) = (DataAll(2, thisStep) * 25 / value_I_MAX)
+            Next thisStep
 
             LastData = True
 

@@ -124,7 +124,6 @@ Partial Public Class PPH1503DForm
     End Sub
     Private Sub ButtonSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSaveAs.Click
         Dim SaveFileName As String
-        Dim SPath As String
         Dim SaveFileDialog1 = New SaveFileDialog
         SaveFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments  '存檔主程式
         SaveFileDialog1.Filter = "Curve File (*.csv)|*.csv"
@@ -133,7 +132,6 @@ Partial Public Class PPH1503DForm
         '如果開啟檔案沒有錯誤
         If SaveFileDialog1.ShowDialog(Me) = DialogResult.OK Then
             SaveFileName = SaveFileDialog1.FileName
-            SPath = My.Computer.FileSystem.GetParentPath(SaveFileName)  '存檔路徑
             ' DataAll is resized to 3 rows by numStep columns before GetData fills it. For
             ' example, numStep = 5 gives DataAll(2, 4).
             ReDim DataAll(2, CInt(numStep.Value) - 1)

@@ -419,12 +419,12 @@ Partial Public Class PPH1503DForm
     Private Sub NumPulseintTime_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseintTime.ValueChanged
 
         Dim s As String = ""
-        Dim HEX As Integer
+        Dim LastTwoDigits As Integer
 
         s = Str(NumPulseintTime.Value)
         ' Val of the last two characters of Str(). With the 33 minimum and 34 step, 67 gives 67,
         ' which snaps down to 66.
-        HEX = Val(s.Substring(s.Length - 2))
+        LastTwoDigits = Val(s.Substring(s.Length - 2))
 
 
         If IsSendOK Then
@@ -442,13 +442,13 @@ Partial Public Class PPH1503DForm
                 SendLintIntT(1)
             Else
 
-                If HEX > 0 And HEX < 33 Then
+                If LastTwoDigits > 0 And LastTwoDigits < 33 Then
                     ' Assigning Value re-enters this handler. The ending is now 00, 33 or 66, so
                     ' that pass does not snap again.
                     NumPulseintTime.Value = Val(s.Substring(0, s.Length - 2) + "00")
-                ElseIf HEX > 66 Then
+                ElseIf LastTwoDigits > 66 Then
                     NumPulseintTime.Value = Val(s.Substring(0, s.Length - 2) + "66")
-                ElseIf HEX > 33 And HEX < 66 Then
+                ElseIf LastTwoDigits > 33 And LastTwoDigits < 66 Then
                     NumPulseintTime.Value = Val(s.Substring(0, s.Length - 2) + "33")
                 End If
                 SendIntTime(1)
@@ -461,10 +461,10 @@ Partial Public Class PPH1503DForm
     Private Sub NumPulseintTime2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumPulseintTime2.ValueChanged
 
         Dim s As String = ""
-        Dim HEX As Integer
+        Dim LastTwoDigits As Integer
 
         s = Str(NumPulseintTime2.Value)
-        HEX = Val(s.Substring(s.Length - 2))
+        LastTwoDigits = Val(s.Substring(s.Length - 2))
 
         If IsSendOK Then
             If cobType2.Text = "LINTegration" Then
@@ -476,11 +476,11 @@ Partial Public Class PPH1503DForm
                 End If
                 SendLintIntT(2)
             Else
-                If HEX > 0 And HEX < 33 Then
+                If LastTwoDigits > 0 And LastTwoDigits < 33 Then
                     NumPulseintTime2.Value = Val(s.Substring(0, s.Length - 2) + "00")
-                ElseIf HEX > 66 Then
+                ElseIf LastTwoDigits > 66 Then
                     NumPulseintTime2.Value = Val(s.Substring(0, s.Length - 2) + "66")
-                ElseIf HEX > 33 And HEX < 66 Then
+                ElseIf LastTwoDigits > 33 And LastTwoDigits < 66 Then
                     NumPulseintTime2.Value = Val(s.Substring(0, s.Length - 2) + "33")
                 End If
                 SendIntTime(2)

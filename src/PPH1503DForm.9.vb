@@ -242,17 +242,17 @@ Partial Public Class PPH1503DForm
     Sub ReadPcurData()
         Dim rNum As Integer = 0
         Dim TempVal As String = ""
-        Dim TEMrD As String
+        Dim Sample As String
         Dim tempdata() As String
         Dim BlockSize As Integer = 500
         Try
             PPH.SendQuery("read" & PictureBox1DataControl & ":arr?", TempVal, , , BlockSize)
             tempdata = TempVal.Split(",") '将数组拆分开来
-            For Each TEMrD In tempdata
+            For Each Sample In tempdata
                 ' Val turns a non-numeric field into 0. A reply with more fields than PD holds
                 ' throws, and the handler below exits with PD only partly refilled; DrawPcur still
                 ' plots it.
-                PD(rNum) = Val(TEMrD)
+                PD(rNum) = Val(Sample)
                 rNum = rNum + 1
             Next
         Catch ex As Exception

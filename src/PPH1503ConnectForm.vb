@@ -26,9 +26,9 @@ Public Class PPH1503ConnectForm
     Sub RefreshCOM()
         Dim Portnames() As String = System.IO.Ports.SerialPort.GetPortNames()
         ComboBox1.Items.Clear()
-        Dim j As String
-        For Each j In Portnames
-            ComboBox1.Items.Add(j)
+        Dim PortName As String
+        For Each PortName In Portnames
+            ComboBox1.Items.Add(PortName)
         Next
         ' Refresh is kept as the last entry. Picking it rescans the ports.
         ComboBox1.Items.Add("Refresh")
@@ -70,7 +70,7 @@ Public Class PPH1503ConnectForm
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim msg As String = ""
+        Dim name As String = ""
         Try
             ' Polling stops while the link is replaced. This handler never turns the timers back
             ' on, even after a successful connect.
@@ -103,9 +103,9 @@ Public Class PPH1503ConnectForm
                 IsSendOK = True
                 ' Close does not end this handler, so the lines below still run.
                 Me.Close()
-                msg = PPHSeriesForm.Get_model_name
+                name = PPHSeriesForm.Get_model_name
                 ' A PortName of COM3 gives a title ending in "(COM3)".
-                PPHSeriesForm.Text = (msg & "(" & PPH.PortName & ")")
+                PPHSeriesForm.Text = (name & "(" & PPH.PortName & ")")
                 PPH1503Form.ToolStripStatusLabel.Text = "Connect Successful !"
             Else
                 MsgBox("Connection Failed !", 0, "Connect")
@@ -116,7 +116,7 @@ Public Class PPH1503ConnectForm
         End Try
     End Sub
 
-    Sub Able()   '可以操作的
+    Sub EnableControls()   '可以操作的
         PPH1503Form.ButtonView.Enabled = True
         PPH1503Form.ButtonStopprogram.Enabled = True
         PPH1503Form.ButtonOutput.Enabled = True

@@ -10,11 +10,11 @@ Public Class PPH1503DataForm
     Dim k As Integer
     Dim j As Integer
     ''' <summary>
-    ''' maxcurr and mincurr hold sample indices, not currents. Save writes them, and a double-click
-    ''' on the box uses them to select the row.
+    ''' maxIndex and minIndex hold sample indices. Save writes them, and a double-click on the box
+    ''' uses them to select the row.
     ''' </summary>
-    Dim maxcurr As Integer
-    Dim mincurr As Integer
+    Dim maxIndex As Integer
+    Dim minIndex As Integer
 
     Private Sub DataForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -29,20 +29,20 @@ Public Class PPH1503DataForm
                 If j > RealCount Then
                     j = RealCount
                 End If
-                Dim cc As Single
-                cc = 0
-                maxcurr = 0
-                mincurr = 0
+                Dim aver As Single
+                aver = 0
+                maxIndex = 0
+                minIndex = 0
                 ' Clear keeps the uncommitted new row, which the grid does not let be removed.
                 Me.DataGridView1.Rows.Clear()
                 For i = 0 To j - 1
-                    If RealCurr(i) > RealCurr(maxcurr) Then
-                        maxcurr = i
+                    If RealCurr(i) > RealCurr(maxIndex) Then
+                        maxIndex = i
                     End If
-                    If RealCurr(i) < RealCurr(mincurr) Then
-                        mincurr = i
+                    If RealCurr(i) < RealCurr(minIndex) Then
+                        minIndex = i
                     End If
-                    cc = cc + RealCurr(i)
+                    aver = aver + RealCurr(i)
                     Me.DataGridView1.Rows.Add()
                     Me.DataGridView1.CurrentCell = Me.DataGridView1(0, i - k)
                     Me.DataGridView1.CurrentCell.Value = i * RealCycleTime
@@ -50,11 +50,11 @@ Public Class PPH1503DataForm
                     ' RealCurr holds amps, and the grid and boxes show mA.
                     Me.DataGridView1.CurrentCell.Value = RealCurr(i) * 1000
                 Next
-                MaxTB.Text = CStr(RealCurr(maxcurr) * 1000)
-                MinTB.Text = CStr(RealCurr(mincurr) * 1000)
+                MaxTB.Text = CStr(RealCurr(maxIndex) * 1000)
+                MinTB.Text = CStr(RealCurr(minIndex) * 1000)
                 ' Math.Max keeps the divisor at least 1, so an empty run shows 0 instead of
                 ' dividing by zero.
-                AverTB.Text = CStr((cc / Math.Max(j - k, 1)) * 1000)
+                AverTB.Text = CStr((aver / Math.Max(j - k, 1)) * 1000)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.ToString())
@@ -66,7 +66,6 @@ Public Class PPH1503DataForm
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim filepath As String
         Dim SaveFileDialog1 As New SaveFileDialog
 
         SaveFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
@@ -74,14 +73,13 @@ Public Class PPH1503DataForm
         SaveFileDialog1.RestoreDirectory = False
         If SaveFileDialog1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             Dim fileDat As String = SaveFileDialog1.FileName
-            filepath = My.Computer.FileSystem.GetParentPath(fileDat)
             Dim sw As New StreamWriter(fileDat, False)
             If Trim(fileDat) <> "" Then
                 Try
                     sw.WriteLine("Test Time(S):," + StopTB.Text + ",")
                     sw.WriteLine("Cycle Time(ms):," + CycleTB.Text + ",")
-                    sw.WriteLine("Max(mA):," + MaxTB.Text + "," + CStr(maxcurr) + ",")
-                    sw.WriteLine("Min(mA):," + MinTB.Text + "," + CStr(mincurr) + ",")
+                    sw.WriteLine("Max(mA):," + MaxTB.Text + "," + CStr(maxIndex) + ",")
+                    sw.WriteLine("Min(mA):," + MinTB.Text + "," + CStr(minIndex) + ",")
                     sw.WriteLine("Average(mA):," + AverTB.Text + ",")
                     ' Sample rows below this header are written in amps, while the summary lines
                     ' above are in mA.
@@ -103,11 +101,11 @@ Public Class PPH1503DataForm
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim sr As System.IO.StreamReader
-        Dim one As String
+        Dim dataLine As String
         Dim row As Integer
         Dim columns() As String
         Dim OpenFileDialog1 As New OpenFileDialog
-        Dim mydocarr As Integer = 0
+        Dim line As Integer = 0
         Dim Ctimems As Boolean = False
         Dim attr As String
 
@@ -122,14 +120,14 @@ Public Class PPH1503DataForm
 
                     ' Reads at most six header lines, the count Save writes. The loop ends after
                     ' the sixth, even without a Time(ms) line.
-                    mydocarr = -6
+                    line = -6
                     LeftX = 0
 
-                    Do While sr.Peek() > 0 And mydocarr < 0
+                    Do While sr.Peek() > 0 And line < 0
 
-                        If mydocarr < 0 Then
-                            one = sr.ReadLine()
-                            columns = Split(one, ",")
+                        If line < 0 Then
+                            dataLine = sr.ReadLine()
+                            columns = Split(dataLine, ",")
                             ' Spaces are removed and case is folded, so "Test Time(S):" and
                             ' "testtime(s)" both match.
                             attr = LCase(Trim(Replace(columns(0), " ", "")))
@@ -147,32 +145,32 @@ Public Class PPH1503DataForm
                                 MaxTB.Text = columns(1)
                                 ' Val returns 0 for text that is not numeric, so a malformed index
                                 ' becomes sample 0.
-                                maxcurr = CInt(Val(columns(2)))
+                                maxIndex = CInt(Val(columns(2)))
                             ElseIf attr = "min(ma):" Or attr = "min(ma)" Then
                                 MinTB.Text = columns(1)
-                                mincurr = CInt(Val(columns(2)))
+                                minIndex = CInt(Val(columns(2)))
                             ElseIf attr = "average(ma):" Or attr = "average(ma)" Then
                                 AverTB.Text = columns(1)
                             ElseIf attr = "time(ms):" Or attr = "time(ms)" Then
                                 Ctimems = True
                             End If
                         End If
-                        mydocarr += 1
+                        line += 1
                     Loop
                     If Ctimems = True Then
-                        Dim cct As Int32
+                        Dim i As Int32
                         Me.DataGridView1.Rows.Clear()
                         ' Tops the grid up to one row per sample. For 2 s at 10 ms, RowCount is 1
                         ' after clearing (the new row), so the loop adds 200 rows.
-                        For cct = 0 To CInt((RightX - LeftX) * 1000 / RealCycleTime - DataGridView1.RowCount)
+                        For i = 0 To CInt((RightX - LeftX) * 1000 / RealCycleTime - DataGridView1.RowCount)
                             Me.DataGridView1.Rows.Add()
                         Next
                         RealCount = CInt(((RightX - LeftX) * 1000 / RealCycleTime))
                         ' Extra lines in the file are ignored, and a short file leaves the
                         ' remaining cells empty.
                         Do While sr.Peek() > 0 And row < ((RightX - LeftX) * 1000 / RealCycleTime)
-                            one = sr.ReadLine()
-                            columns = Split(one, ",")
+                            dataLine = sr.ReadLine()
+                            columns = Split(dataLine, ",")
                             Me.DataGridView1.CurrentCell = Me.DataGridView1(0, row)
 
                             Me.DataGridView1.CurrentCell.Value = Val(columns(0))
@@ -216,7 +214,7 @@ Public Class PPH1503DataForm
     End Sub
 
     Private Sub MaxTB_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MaxTB.DoubleClick
-        Me.DataGridView1.CurrentCell = Me.DataGridView1(1, maxcurr - k)
+        Me.DataGridView1.CurrentCell = Me.DataGridView1(1, maxIndex - k)
     End Sub
 
     Private Sub MaxTB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaxTB.TextChanged
@@ -225,7 +223,7 @@ Public Class PPH1503DataForm
 
 
     Private Sub MinTB_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MinTB.DoubleClick
-        Me.DataGridView1.CurrentCell = Me.DataGridView1(1, mincurr - k)
+        Me.DataGridView1.CurrentCell = Me.DataGridView1(1, minIndex - k)
     End Sub
 
     Private Sub MinTB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MinTB.TextChanged

@@ -13,8 +13,6 @@ Public Class PPH1503SettingForm
         Else
             ' On rejection the previous values stay in force, but the plot is still redrawn and
             ' the dialog still closes.
-            RealCycleTime = RealCycleTime
-            RealTestTime = RealTestTime
             MessageBox.Show("Time Setting Error!")
         End If
 
@@ -23,8 +21,6 @@ Public Class PPH1503SettingForm
             RealMaxY = NumericUpDown3.Value
             RealMinY = NumericUpDown4.Value
         Else
-            RealMaxY = RealMaxY
-            RealMinY = RealMinY
             MessageBox.Show("Current Setting Error!")
         End If
 

@@ -48,7 +48,7 @@ Partial Public Class PPH1503Form
         Dim cmdresult As String = ""
         Dim CRead As String = ""
         Dim ReadPcurAver As String = ""
-        Dim ReadPcurTime As String = ""
+        Dim ReadPcurDelay As String = ""
         Dim ReadPcurSyncL As String = ""
 
         Try
@@ -72,10 +72,10 @@ Partial Public Class PPH1503Form
                 NumPulseintTime.Value = Val(CRead) * 1000000
             End If
 
-            PPH.SendQuery("sens:pcur:sync:delay?", ReadPcurTime)
+            PPH.SendQuery("sens:pcur:sync:delay?", ReadPcurDelay)
             ' Val returns 0 for an empty or non-numeric reply. A value outside the control's
             ' Minimum/Maximum throws, and the Catch then skips the remaining queries.
-            NumPulseDelay.Value = Val(ReadPcurTime)
+            NumPulseDelay.Value = Val(ReadPcurDelay)
 
             PPH.SendQuery("sens:pcur:sync:tlevel?", ReadPcurSyncL)
             NumPulseLevel.Value = Val(ReadPcurSyncL)

@@ -44,12 +44,12 @@ Partial Public Class PPH1503Form
         Pic.ScaleTransform(1, -1)
 
         For I = 0 To 500 Step 50
-            ' Each 50 px division adds C6. Example: I = 150 gives Szoom + 3 * C6.
-            Pic.DrawString(VB.Format(Szoom + C6 * (I / 50), "0.0"), FN, BlackBrush, I - 10, 5)
+            ' Each 50 px division adds TimeDivValue. Example: I = 150 gives Szoom + 3 * TimeDivValue.
+            Pic.DrawString(VB.Format(Szoom + TimeDivValue * (I / 50), "0.0"), FN, BlackBrush, I - 10, 5)
         Next I
 
         For ID = 0 To 360 Step 72
-            Pic.DrawString(Str(Vvalue + V6 * ID / NumVC), FN, BlackBrush, -30, -ID - 5)
+            Pic.DrawString(Str(Vvalue + CurrDivValue * ID / NumVC), FN, BlackBrush, -30, -ID - 5)
         Next ID
 
         Pic.DrawString("I(mA)", FN, BlackBrush, 0, -380)
@@ -76,7 +76,7 @@ Partial Public Class PPH1503Form
         ConnectForm.ShowDialog(Me)
 
         If IsSendOK Then
-            Able()
+            EnableControls()
             ReadPPH()
 
             ' The 250 ms poll starts only when Timer1Flag is 1 and the mode is "V AND I".
@@ -103,7 +103,7 @@ Partial Public Class PPH1503Form
 
         End If
     End Sub
-    Public Sub Able()
+    Public Sub EnableControls()
 
         ButtonView.Enabled = True
         ButtonStopprogram.Enabled = True
@@ -420,7 +420,7 @@ Partial Public Class PPH1503Form
                 D(I) = (DataAll(1, I) * 25 / Volt)
             Next I
             LastData = True
-            DrawPragram(Pic1.CreateGraphics())
+            DrawProgram(Pic1.CreateGraphics())
             ButtonSendprogram.Enabled = True
             cobProgramVolt.Enabled = True
             DataOK = True
@@ -434,7 +434,7 @@ Partial Public Class PPH1503Form
     ''' </summary>
     Private Sub ButtonSendprogram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSendprogram.Click
         Dim I As Integer
-        Dim StepNum As String = ""
+        Dim StepAck As String = ""
         Dim BackData As String = ""
         Dim SendErr As Integer
 
@@ -468,9 +468,9 @@ Partial Public Class PPH1503Form
                         Application.DoEvents()
                         Do
                             '停止更新时间不能太长。无输出时，测试 2010-10-18
-                            PPH.SendQuery("trig:ext:step " & I + 1 & "," & DataAll(1, I).ToString(cultureFormat) & "," & DataAll(0, I).ToString(cultureFormat), StepNum)
-                            StepNum = Replace(StepNum, vbLf, "")
-                            If StepNum = "ACK" Then
+                            PPH.SendQuery("trig:ext:step " & I + 1 & "," & DataAll(1, I).ToString(cultureFormat) & "," & DataAll(0, I).ToString(cultureFormat), StepAck)
+                            StepAck = Replace(StepAck, vbLf, "")
+                            If StepAck = "ACK" Then
 
                                 Exit Do
                             Else
@@ -548,22 +548,20 @@ Partial Public Class PPH1503Form
     Private Sub ButtonSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSaveAs.Click
 
         Dim saveFile As SaveFileDialog = New SaveFileDialog()
-        Dim filepath As String
 
         saveFile.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
         saveFile.Filter = "Curve File (*.csv)|*.csv"
         saveFile.RestoreDirectory = False
         If saveFile.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
             Dim FileName As String = saveFile.FileName
-            filepath = My.Computer.FileSystem.GetParentPath(FileName)
-            ReDim DataAll(1, CInt(numStep.Value) - 1)
+            ReDim DataAll(1, numStep.Value - 1)
             GetData(numStep.Value)
             If DataError = True Then
 
                 Return
             End If
 
-            WriteToFile(FileName, DataAll, NumericUpDown6.Value(), CInt(numStep.Value))
+            WriteToFile(FileName, DataAll, NumericUpDown6.Value(), numStep.Value)
             If DataError = True Then Return
             MsgBox("The Data is saved to " & FileName & """.")
         End If
@@ -605,7 +603,7 @@ Partial Public Class PPH1503Form
 
         GroupBoxPicture.Visible = False
         ButtonStopprogram.Enabled = False
-        DrawPragram(Pic1.CreateGraphics())
+        DrawProgram(Pic1.CreateGraphics())
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click, ToolStripButton1.Click
@@ -653,10 +651,10 @@ Partial Public Class PPH1503Form
         Next
 
         GroupBoxPicture.Visible = True
-        ' The operating controls stay disabled until a connection enables them (Able).
+        ' The operating controls stay disabled until a connection enables them (EnableControls).
         GroupBoxVandI.Enabled = False
         SaveVANDIToolStripMenuItem.Enabled = False
-        Enable()
+        DisableControls()
 
         cobProgramVolt.Enabled = False
 

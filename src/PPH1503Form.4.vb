@@ -54,7 +54,7 @@ Partial Public Class PPH1503Form
         End If
 
     End Sub
-    Public Sub Enable()
+    Public Sub DisableControls()
         ' Every operating control is disabled here. None is re-enabled.
         ButtonView.Enabled = False
         ButtonStopprogram.Enabled = False
@@ -75,7 +75,7 @@ Partial Public Class PPH1503Form
 
         ' Voltage above 9.2 V and current above 3.2 A are never both kept. Raising the voltage
         ' past 9.2 V caps the current at 3.2 A.
-        If CDbl(NumVolt.Value) > 9.2 And CDbl(NumCurr.Value) > 3.2 Then
+        If NumVolt.Value > 9.2 And NumCurr.Value > 3.2 Then
             NumCurr.Value = 3.2
         End If
         If IsSendOK = True Then
@@ -94,7 +94,7 @@ Partial Public Class PPH1503Form
             NumCurr.Maximum = 5.2
             ' This is the reverse of the voltage handler's rule. In the 5A range, a current above
             ' 3.2 A pulls a voltage above 9.2 V down to 9.2 V.
-            If CDbl(NumVolt.Value) > 9.2 And CDbl(NumCurr.Value) > 3.2 Then
+            If NumVolt.Value > 9.2 And NumCurr.Value > 3.2 Then
                 NumVolt.Value = 9.2
             End If
         Else
@@ -563,8 +563,7 @@ Partial Public Class PPH1503Form
         Dim strSplit() As String
         Try
             PPH.Send_Query("read:arr?", tempstring)
-            s = tempstring
-            strSplit = s.Split(",")   ' 分割字符串 
+            strSplit = tempstring.Split(",")   ' 分割字符串 
             For Each s In strSplit
                 ' Val turns an empty or non-numeric field into 0 rather than throwing.
                 PD(count) = Val(s)

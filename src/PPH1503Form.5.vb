@@ -158,17 +158,17 @@ Partial Public Class PPH1503Form
     Private Sub cobTimediv_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobTimediv.SelectedIndexChanged
         ' Timer2 is held off while the scale changes and restarted only when TimeCurrTimer2 is 0.
         Timer2.Enabled = False
-        Dim C6Num As Integer
-        C6Num = Val(cobTimediv.Text)
-        C6 = C6Num
+        Dim TimeDiv As Integer
+        TimeDiv = Val(cobTimediv.Text)
+        TimeDivValue = TimeDiv
 
         ' Nzoom is the number of samples shown and Zoomin the pixels per sample. E.g. "100us"
         ' gives Nzoom = 30, Zoomin ≈ 16.67, Maximum = 166 + 9 = 175; "1ms" gives Nzoom = 300,
         ' Maximum = 16 + 9 = 25.
         If InStr(cobTimediv.Text, "us") <> 0 Then 'zoomin and out mode
-            If C6Num > 33 Then
-                Nzoom = C6Num / 100 * 30
-                Zoomin = CSng(500 / Nzoom)
+            If TimeDiv > 33 Then
+                Nzoom = TimeDiv / 100 * 30
+                Zoomin = 500 / Nzoom
                 ' The +9 pads Maximum because a scroll bar only reaches Maximum - LargeChange + 1.
                 HScrollBar1.Maximum = Fix(5000 / Nzoom) + 9
             Else
@@ -178,14 +178,14 @@ Partial Public Class PPH1503Form
             End If
             Tms = "us"
         ElseIf InStr(cobTimediv.Text, "ms") <> 0 Then 'zoomin mode ms us allow
-            Nzoom = C6Num * 300
-            Zoomin = CSng(500 / Nzoom)
+            Nzoom = TimeDiv * 300
+            Zoomin = 500 / Nzoom
             HScrollBar1.Maximum = Fix(5000 / Nzoom) + 9
         Else
             ' Any other unit shows all 5000 samples at 0.1 px each on a single page.
-            C6 = 16.7
+            TimeDivValue = 16.7
             Nzoom = 5000
-            Zoomin = CSng(0.1)
+            Zoomin = 0.1
             HScrollBar1.Maximum = 9
             Tms = "ms"
         End If
@@ -216,9 +216,9 @@ Partial Public Class PPH1503Form
                 Exit For
             End If
             ' Maps a sample into 0..1 of the plot height, clamped, then scales it to 360 px. E.g.
-            ' PD = 0.25, Vvalue = 0, V6 = 100 gives 250 / 500 = 0.5, drawn at 180.
-            y1 = (PD(Hvalue + i) * 1000 - Vvalue) / (V6 * 5)
-            y2 = (PD(Hvalue + i + 1) * 1000 - Vvalue) / (V6 * 5)
+            ' PD = 0.25, Vvalue = 0, CurrDivValue = 100 gives 250 / 500 = 0.5, drawn at 180.
+            y1 = (PD(Hvalue + i) * 1000 - Vvalue) / (CurrDivValue * 5)
+            y2 = (PD(Hvalue + i + 1) * 1000 - Vvalue) / (CurrDivValue * 5)
             If y1 < 0 Then y1 = 0
             If y1 > 1 Then y1 = 1
             If y2 < 0 Then y2 = 0
@@ -228,8 +228,8 @@ Partial Public Class PPH1503Form
         ' After a full For loop i equals Nzoom - 1, so this draws the window's last segment; after
         ' Exit For the test fails and nothing more is drawn.
         If Hvalue + i <= 4998 Then
-            y1 = (PD(Hvalue + i) * 1000 - Vvalue) / (V6 * 5)
-            y2 = (PD(Hvalue + i + 1) * 1000 - Vvalue) / (V6 * 5)
+            y1 = (PD(Hvalue + i) * 1000 - Vvalue) / (CurrDivValue * 5)
+            y2 = (PD(Hvalue + i + 1) * 1000 - Vvalue) / (CurrDivValue * 5)
             If y1 < 0 Then y1 = 0
             If y1 > 1 Then y1 = 1
             If y2 < 0 Then y2 = 0
@@ -239,10 +239,10 @@ Partial Public Class PPH1503Form
         ToolStripStatusLabel.Text = "OK"
     End Sub
     Private Sub HScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar1.Scroll
-        Szoom = HScrollBar1.Value * 10 * C6
+        Szoom = HScrollBar1.Value * 10 * TimeDivValue
         ' Each scroll step moves a whole window of Nzoom samples; e.g. Nzoom = 30 and Value = 3
         ' give Hvalue = 90.
-        Hvalue = CInt(HScrollBar1.Value * Nzoom)
+        Hvalue = HScrollBar1.Value * Nzoom
         ReDrawPcur()
     End Sub
 
@@ -257,22 +257,22 @@ Partial Public Class PPH1503Form
 
     Private Sub PictureBox1_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseWheel
         Try
-            Dim XX As Integer
-            Dim XKuang, X As Integer
+            Dim movepoint As Integer
+            Dim allpointnum, movetimems As Integer
             If ZoomOK Then
                 ' Wheel up widens the span 1.4× and wheel down narrows it 0.6×, keeping the cycle
                 ' under the cursor at the same screen position; the plot spans x = 50 to 550.
                 If (e.Delta > 0) Then
                     If (PoX >= 50) And (PoX <= 550) Then
                         ' E.g. LeftX 0, RightX 10, RealCycleTime 100, PoX 300, RealTestTime 20:
-                        ' XKuang = 100, XX = 50, X = 5000, so RightX = 12 and LeftX = -2, and the
-                        ' view resets to 0..RealTestTime.
-                        XKuang = Int(((RightX - LeftX) * 1000) / RealCycleTime)
-                        X = Int((PoX - 50) / 500 * XKuang) * RealCycleTime + LeftX * 1000
-                        XX = Int((PoX - 50) / 500 * XKuang)
+                        ' allpointnum = 100, movepoint = 50, movetimems = 5000, so RightX = 12 and
+                        ' LeftX = -2, and the view resets to 0..RealTestTime.
+                        allpointnum = Int(((RightX - LeftX) * 1000) / RealCycleTime)
+                        movetimems = Int((PoX - 50) / 500 * allpointnum) * RealCycleTime + LeftX * 1000
+                        movepoint = Int((PoX - 50) / 500 * allpointnum)
                         If (RightX - LeftX) < RealTestTime Then
-                            RightX = ((XKuang - XX) * 1.4 * RealCycleTime + X) / 1000
-                            LeftX = (X - XX * 1.4 * RealCycleTime) / 1000
+                            RightX = ((allpointnum - movepoint) * 1.4 * RealCycleTime + movetimems) / 1000
+                            LeftX = (movetimems - movepoint * 1.4 * RealCycleTime) / 1000
                             ' If either edge overruns, the whole test time is shown instead of
                             ' shifting the window.
                             If RightX > RealTestTime Then
@@ -286,16 +286,16 @@ Partial Public Class PPH1503Form
                     End If
                 Else
                     If (PoX >= 50) And (PoX <= 550) Then
-                        XKuang = (((RightX - LeftX) * 1000) / RealCycleTime)
-                        X = ((PoX - 50) / 500 * XKuang) * RealCycleTime + LeftX * 1000
-                        XX = ((PoX - 50) / 500 * XKuang)
+                        allpointnum = (((RightX - LeftX) * 1000) / RealCycleTime)
+                        movetimems = ((PoX - 50) / 500 * allpointnum) * RealCycleTime + LeftX * 1000
+                        movepoint = ((PoX - 50) / 500 * allpointnum)
                         If (RightX - LeftX) > 1 Then
-                            RightX = ((XKuang - XX) * 0.6 * RealCycleTime + X) / 1000
-                            LeftX = (X - XX * 0.6 * RealCycleTime) / 1000
+                            RightX = ((allpointnum - movepoint) * 0.6 * RealCycleTime + movetimems) / 1000
+                            LeftX = (movetimems - movepoint * 0.6 * RealCycleTime) / 1000
                             ' The span never drops below 1; it snaps to the one-unit window
                             ' holding the cursor.
                             If (RightX - LeftX) < 1 Then
-                                LeftX = Fix(X / 1000)
+                                LeftX = Fix(movetimems / 1000)
                                 RightX = LeftX + 1
                             End If
                         End If
@@ -328,17 +328,17 @@ Partial Public Class PPH1503Form
 
     Private Sub cobCurrdiv_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobCurrdiv.SelectedIndexChanged
         Timer2.Enabled = False
-        Dim V6Num As Integer
-        V6Num = Val(cobCurrdiv.Text)
-        V6 = V6Num
+        Dim CurrDiv As Integer
+        CurrDiv = Val(cobCurrdiv.Text)
+        CurrDivValue = CurrDiv
 
         If InStr(cobCurrdiv.Text, "mA") <> 0 Then 'zoomin and out mode
             ' E.g. "100mA" gives Maximum = 19 and Value = 10.
-            VScrollBar1.Maximum = 1000 / V6Num + 9
-            VScrollBar1.Value = 1000 / V6Num
+            VScrollBar1.Maximum = 1000 / CurrDiv + 9
+            VScrollBar1.Value = 1000 / CurrDiv
         Else
             VScrollBar1.Maximum = 9
-            V6 = 1000
+            CurrDivValue = 1000
         End If
         ' Setting Value raises no Scroll event, so the offset follows the bar's zero position here.
         Vvalue = 0
@@ -350,23 +350,22 @@ Partial Public Class PPH1503Form
     End Sub
     Private Sub VScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles VScrollBar1.Scroll
         ' Value 0 gives the largest offset and Value = Maximum - 9 gives 0. E.g. Maximum 19, Value
-        ' 5, V6 100 give Vvalue = 500.
-        Vvalue = (VScrollBar1.Maximum - VScrollBar1.Value - 9) * V6
+        ' 5, CurrDivValue 100 give Vvalue = 500.
+        Vvalue = (VScrollBar1.Maximum - VScrollBar1.Value - 9) * CurrDivValue
         ReDrawPcur()
     End Sub
 
     Private Sub ButtonReload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReload.Click
-        Dim bufvp, BUF As String
-        bufvp = ""
-        BUF = ""
+        Dim LintReading As String
+        LintReading = ""
         Application.DoEvents()
         ' Reset first so a failed query never leaves the previous reading shown.
         LabelSourceDVM.Text = "0.0000 A"
         Try
             ' E.g. 1.5 becomes 1500.
             TimeOutS = Convert.ToInt32(NumPulseDelay.Value * 1000)
-            PPH.SendQuery("meas:lint?", bufvp)
-            LabelSourceDVM.Text = Format(Math.Round(Val(bufvp), 4), "0.0000") + " A"
+            PPH.SendQuery("meas:lint?", LintReading)
+            LabelSourceDVM.Text = Format(Math.Round(Val(LintReading), 4), "0.0000") + " A"
         Catch ex As Exception
             LabelSourceDVM.Text = "TimeOUT"
         End Try
@@ -379,7 +378,7 @@ Partial Public Class PPH1503Form
     End Sub
 
     Private Sub Pic1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Pic1.Paint
-        DrawPragram(e.Graphics)
+        DrawProgram(e.Graphics)
     End Sub
 
     Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
@@ -431,15 +430,15 @@ Partial Public Class PPH1503Form
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         AboutBox.ShowDialog(Me)
     End Sub
-    Sub DrawPragram(ByVal Pic As Graphics)
+    Sub DrawProgram(ByVal Pic As Graphics)
         Dim i, j, k As Integer
-        Dim Penblack As New Pen(Color.White, 1)
-        Dim strVolt As String = ""
+        Dim LinePen As New Pen(Color.White, 1)
+        Dim AxisTitle As String = ""
         MP = New MyCanvas(Pic1.Width, Pic1.Height, Color.Black)
         MP.MyGraphic.Clear(Color.Black)
         MYpen.Color = Color.White
         MYpen.DashStyle = Drawing2D.DashStyle.Solid
-        Penblack.DashStyle = Drawing2D.DashStyle.Solid
+        LinePen.DashStyle = Drawing2D.DashStyle.Solid
         If LastData Then
             Dim Unit As String
             If Sum > 1 Then
@@ -450,28 +449,28 @@ Partial Public Class PPH1503Form
             Else
                 Unit = FormatNumber((Sum * 100), 1, , , False)
             End If
-            Dim myb As New SolidBrush(Color.White)
+            Dim WhiteBrush As New SolidBrush(Color.White)
             Dim fnt As New Font("Arial", 8)
             For i = 0 To 300 Step 30
-                MP.MyGraphic.DrawString(i / 30 * Val(Unit), fnt, myb, i + 30, 230)
+                MP.MyGraphic.DrawString(i / 30 * Val(Unit), fnt, WhiteBrush, i + 30, 230)
             Next
             If Sum > 1 Then
-                strVolt = "T(s)"
+                AxisTitle = "T(s)"
             Else
-                strVolt = "T(ms)"
+                AxisTitle = "T(ms)"
             End If
-            MP.MyGraphic.DrawString(strVolt, fnt, myb, 330, 247)
+            MP.MyGraphic.DrawString(AxisTitle, fnt, WhiteBrush, 330, 247)
 
-            Dim Mya As New SolidBrush(Color.Red)
+            Dim RedBrush As New SolidBrush(Color.Red)
             For i = 0 To 200 Step 25
-                MP.MyGraphic.DrawString(Val(cobProgramVolt.Text) * i / 25, fnt, Mya, 20, 200 - i + 20)
+                MP.MyGraphic.DrawString(Val(cobProgramVolt.Text) * i / 25, fnt, RedBrush, 20, 200 - i + 20)
             Next
             If Val(cobProgramVolt.Text) > 5 Then
-                strVolt = "V(mv)"
+                AxisTitle = "V(mv)"
             Else
-                strVolt = "V(v)"
+                AxisTitle = "V(v)"
             End If
-            MP.MyGraphic.DrawString(strVolt, fnt, Mya, 10, 5)
+            MP.MyGraphic.DrawString(AxisTitle, fnt, RedBrush, 10, 5)
 
         End If
 
@@ -480,20 +479,20 @@ Partial Public Class PPH1503Form
         ' px divisions.
         MP.MyGraphic.TranslateTransform(40, 225)
         MP.MyGraphic.ScaleTransform(1, -1)
-        MP.MyGraphic.DrawRectangle(Penblack, 0, 0, 300, 200)
+        MP.MyGraphic.DrawRectangle(LinePen, 0, 0, 300, 200)
 
-        Penblack = New Pen(Color.Gray, 0.1)
-        Penblack.DashStyle = Drawing2D.DashStyle.Dash
+        LinePen = New Pen(Color.Gray, 0.1)
+        LinePen.DashStyle = Drawing2D.DashStyle.Dash
         For i = 30 To 270 Step 30
-            MP.MyGraphic.DrawLine(Penblack, i, 0, i, 200)
+            MP.MyGraphic.DrawLine(LinePen, i, 0, i, 200)
         Next
         For j = 25 To 175 Step 25
-            MP.MyGraphic.DrawLine(Penblack, 0, j, 300, j)
+            MP.MyGraphic.DrawLine(LinePen, 0, j, 300, j)
         Next
 
         If LastData Then
-            Penblack.Color = Color.Red
-            Penblack.DashStyle = Drawing2D.DashStyle.Solid
+            LinePen.Color = Color.Red
+            LinePen.DashStyle = Drawing2D.DashStyle.Solid
             k = 0
             ' Levels are capped at the top edge, 200 px, by changing D itself.
             For i = 0 To DrawStep
@@ -504,12 +503,12 @@ Partial Public Class PPH1503Form
             ' Each step draws its level across Tim(i) px, then a riser to the next level; the last
             ' riser has zero length.
             For i = 0 To DrawStep
-                MP.MyGraphic.DrawLine(Penblack, k, D(i), k + Tim(i), D(i))
+                MP.MyGraphic.DrawLine(LinePen, k, D(i), k + Tim(i), D(i))
 
                 If i < DrawStep Then
-                    MP.MyGraphic.DrawLine(Penblack, k + Tim(i), D(i), k + Tim(i), D(i + 1))
+                    MP.MyGraphic.DrawLine(LinePen, k + Tim(i), D(i), k + Tim(i), D(i + 1))
                 Else
-                    MP.MyGraphic.DrawLine(Penblack, k + Tim(i), D(i), k + Tim(i), D(i))
+                    MP.MyGraphic.DrawLine(LinePen, k + Tim(i), D(i), k + Tim(i), D(i))
                 End If
                 k = k + Tim(i)
             Next
@@ -530,7 +529,7 @@ Partial Public Class PPH1503Form
         End Select
 
         Dim i As Integer
-        ' DrawPragram reads D up to DrawStep, so DrawStep must stay below numStep.Value.
+        ' DrawProgram reads D up to DrawStep, so DrawStep must stay below numStep.Value.
         ReDim D(numStep.Value - 1)
         For i = 0 To numStep.Value - 1
             ' 25 px per division of Scale; e.g. a value of 2.0 with Scale 0.5 gives 100 px.
@@ -538,7 +537,7 @@ Partial Public Class PPH1503Form
         Next
 
         Using g As Graphics = Pic1.CreateGraphics
-            DrawPragram(g)
+            DrawProgram(g)
         End Using
     End Sub
 

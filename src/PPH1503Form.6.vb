@@ -130,9 +130,8 @@ Partial Public Class PPH1503Form
     Public Sub DrawRealTime(ByVal Pic As Graphics)
 
 
-        Dim i, k As Integer
+        Dim i As Integer
         Dim LinePen As New Pen(Color.White, 2)
-        Dim datastr As String = ""
         Dim x1, y1, x2, y2 As Single
         Dim SBrush As New SolidBrush(Color.Yellow)
         Dim myfont As New Font("Arial", 10)
@@ -212,7 +211,6 @@ Partial Public Class PPH1503Form
 
                 LinePen.Color = Color.Red
                 LinePen.DashStyle = Drawing2D.DashStyle.Solid
-                k = 0
                 For i = 0 To RealCount - 2
                     ' Current is plotted in mA against RealMinY to RealMaxY. Only values above
                     ' RealMaxY are held at the top edge of 350.
@@ -248,7 +246,6 @@ Partial Public Class PPH1503Form
 
         Dim i As Integer
         Dim LinePen As New Pen(Color.White, 2)
-        Dim datastr As String = ""
         Dim x1, y1, x2, y2 As Single
         Dim SBrush As New SolidBrush(Color.Yellow)
         Dim myfont As New Font("Arial", 10)
@@ -307,15 +304,15 @@ Partial Public Class PPH1503Form
 
                 LinePen.Color = Color.Red
                 LinePen.DashStyle = Drawing2D.DashStyle.Solid
-                Dim Beg, eend As Integer
+                Dim FirstSample, LastSample As Integer
                 ' Window start as a sample index. For example, LeftX 2 s at 100 ms gives index 20.
                 ' The Integer assignment rounds the Double.
-                Beg = ((LeftX - 0) * 1000) / RealCycleTime
+                FirstSample = (LeftX * 1000) / RealCycleTime
                 ' The last index is two below the window end, so RealCurr(i + 1) stays inside it.
                 ' For example, RightX 5 s at 100 ms gives 48, and the last segment runs from
                 ' sample 48 to 49.
-                eend = ((RightX * 1000) / RealCycleTime - 2)
-                For i = Beg To eend
+                LastSample = ((RightX * 1000) / RealCycleTime - 2)
+                For i = FirstSample To LastSample
 
                     ' Maps the window onto 0 to 5000 units, which is 500 px after the 0.1 scale.
                     x1 = (i - (LeftX * 1000) / RealCycleTime) * 5000 / (((RightX - LeftX) * 1000) / RealCycleTime)
@@ -464,7 +461,7 @@ Partial Public Class PPH1503Form
 
         GroupBoxPicture.Visible = True
         GroupBoxVandI.Enabled = False
-        Enable()
+        DisableControls()
         cobProgramVolt.Enabled = False
 
 

@@ -97,9 +97,9 @@ Partial Public Class PPH1503Form
     Dim Nzoom As Integer = 5000
     Dim Zoomin As Single = 0.1
     Dim Szoom As Integer = 0
-    Dim C6 As Single = 16.7
+    Dim TimeDivValue As Single = 16.7
     Dim Vvalue As Integer = 0
-    Dim V6 As Integer = 1
+    Dim CurrDivValue As Integer = 1
     Dim LintT As Integer = 0
     Dim CurrStr As String = ""
 

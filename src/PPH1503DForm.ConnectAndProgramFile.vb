@@ -123,8 +123,8 @@ Partial Public Class PPH1503DForm
     End Sub
 
     Private Sub ConnectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click, ConnectToolStripMenuItem.Click
-        Dim p As New PPH1503DConnectForm()
-        p.ShowDialog(Me)
+        Dim ConnectForm As New PPH1503DConnectForm()
+        ConnectForm.ShowDialog(Me)
         ' Nothing is refreshed unless the connect dialog left IsSendOK set.
         If IsSendOK Then
             Call EnableControls()
@@ -550,8 +550,8 @@ Partial Public Class PPH1503DForm
             Case Else : value_I_MAX = Val(cobProgramCurr.Text)
         End Select
         If numStep.Value > 0 Then
-            ' The first dimension 1 + 1 gives rows 0 to 2, matching the layout GetData fills.
-            ReDim DataAll(1 + 1, numStep.Value - 1)
+            ' The first dimension 2 gives rows 0 to 2, matching the layout GetData fills.
+            ReDim DataAll(2, numStep.Value - 1)
 
 
             Call GetData(numStep.Value)

@@ -134,7 +134,7 @@ Partial Public Class PPH1503DForm
             SaveFileName = SaveFileDialog1.FileName
             ' DataAll is resized to 3 rows by numStep columns before GetData fills it. For
             ' example, numStep = 5 gives DataAll(2, 4).
-            ReDim DataAll(2, CInt(numStep.Value) - 1)
+            ReDim DataAll(2, numStep.Value - 1)
             GetData(numStep.Value)
             '偵測錯誤跳出
             If DataError = True Then Exit Sub

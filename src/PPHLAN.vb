@@ -162,7 +162,7 @@ Public Class PPHLAN
     Public Function SendQuery(ByVal Command As String, ByRef inString As String, Optional ByVal Delay_mS As Long = 100, Optional ByVal EOFChar As Char = vbCr, Optional ByVal TimeOut_S As Integer = 1) As Boolean
         Dim isConnected As Boolean = False, ReceivedCount As Integer                                    'Flag to indicate successful query
         Dim valueRead As String = ""                             'String that stores the retrieved data
-        Dim recvBuFF(102400) As Byte
+        Dim recvBuffer(102400) As Byte
         Dim SegmentLength As Integer
         Try
 
@@ -173,10 +173,10 @@ Public Class PPHLAN
                 ' characters; a zero-byte receive gives a length of -1, which Mid rejects with an
                 ' exception.
                 Do
-                    SegmentLength = Sclient.Receive(recvBuFF, ReceivedCount, recvBuFF.Length - ReceivedCount, SocketFlags.None)
+                    SegmentLength = Sclient.Receive(recvBuffer, ReceivedCount, recvBuffer.Length - ReceivedCount, SocketFlags.None)
                     ReceivedCount = ReceivedCount + SegmentLength
-                Loop Until SegmentLength = 0 OrElse recvBuFF(ReceivedCount - 1) = 10
-                valueRead = System.Text.Encoding.ASCII.GetString(recvBuFF)
+                Loop Until SegmentLength = 0 OrElse recvBuffer(ReceivedCount - 1) = 10
+                valueRead = System.Text.Encoding.ASCII.GetString(recvBuffer)
                 valueRead = Mid(Trim(valueRead), 1, ReceivedCount - 1)
                 isConnected = True
             Else
@@ -197,13 +197,13 @@ Public Class PPHLAN
     Public Function Send_Query(ByVal Command As String, ByRef inString As String, Optional ByVal Delay_mS As Long = 100, Optional ByVal EOFChar As Char = vbLf, Optional ByVal TimeOut_S As Integer = 1) As Boolean
         Dim isConnected As Boolean = False
         Dim valueRead As String = ""
-        Dim recvBuFF(102400) As Byte
+        Dim recvBuffer(102400) As Byte
         Dim SegmentLength As Integer
         Try
             If SendCMD(Command) = True Then
                 Do
-                    SegmentLength = Sclient.Receive(recvBuFF)
-                    valueRead = valueRead + System.Text.Encoding.ASCII.GetString(recvBuFF, 0, SegmentLength)
+                    SegmentLength = Sclient.Receive(recvBuffer)
+                    valueRead = valueRead + System.Text.Encoding.ASCII.GetString(recvBuffer, 0, SegmentLength)
                 Loop Until SegmentLength = 0 Or InStr(valueRead, EOFChar) > 0
                 valueRead = Replace(valueRead, EOFChar, "")
                 isConnected = True

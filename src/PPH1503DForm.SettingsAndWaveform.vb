@@ -254,9 +254,9 @@ Partial Public Class PPH1503DForm
             ' PD(4999). PD must therefore hold at least 5000 samples.
             If Hvalue + i > 4998 Then Exit For
             ' Samples are scaled by 1000, so PD is read here in amperes and plotted in mA. The
-            ' trace spans 5 divisions of CurrDivValue above the offset Vvalue, is clamped to 0..1 and then
-            ' mapped to 360 units. For example, with CurrDivValue = 100 and Vvalue = 0, a sample of 0.25 A
-            ' gives 250 / 500 = 0.5, which is drawn at 180.
+            ' trace spans 5 divisions of CurrDivValue above the offset Vvalue, is clamped to 0..1
+            ' and then mapped to 360 units. For example, with CurrDivValue = 100 and Vvalue = 0, a
+            ' sample of 0.25 A gives 250 / 500 = 0.5, which is drawn at 180.
             y1 = (PD(Hvalue + i) * 1000 - Vvalue) / (CurrDivValue * 5)
             y2 = (PD(Hvalue + i + 1) * 1000 - Vvalue) / (CurrDivValue * 5)
 

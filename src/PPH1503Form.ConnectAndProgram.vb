@@ -44,7 +44,8 @@ Partial Public Class PPH1503Form
         Pic.ScaleTransform(1, -1)
 
         For I = 0 To 500 Step 50
-            ' Each 50 px division adds TimeDivValue. Example: I = 150 gives Szoom + 3 * TimeDivValue.
+            ' Each 50 px division adds TimeDivValue. Example: I = 150 gives
+            ' Szoom + 3 * TimeDivValue.
             Pic.DrawString(VB.Format(Szoom + TimeDivValue * (I / 50), "0.0"), FN, BlackBrush, I - 10, 5)
         Next I
 
